@@ -2,9 +2,9 @@ Imports HelpSoft.HtmlHelp
 Imports System.Security.Permissions
 Imports System.Threading
 Imports System.ComponentModel
-Imports BorlasRetail.Common.IO
-Imports BorlasRetail.Forms
-Imports BorlasRetail.Common
+Imports EvlevikRetail.Common.IO
+Imports EvlevikRetail.Forms
+Imports EvlevikRetail.Common
 Imports System.Security.Cryptography
 Imports DirectoryRecursionEngine
 

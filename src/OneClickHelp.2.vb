@@ -34,9 +34,9 @@ Partial Public Class OneClickHelp
             permit = New StartThread 'Instantiate a StartTestVersion object. Instantiate the Newly Defined Event Handler
             ' The license check is started here without showing the license request form.
             permit.IsShowReqLicense = False
-            permit.ThreadRun()    '/* START A NEW THREAD.
             '/* Add another handler to the list of handlers that have already been added to ThreadLicenseEvent
             AddHandler StartThread.ThreadLicenseEvent, New StartThread.ThreadLicenseEventEventHandler(AddressOf ThreadEventOccur)
+            permit.ThreadRun()    '/* START A NEW THREAD.
             '/*------------------------------Finished: Perform a Start Test Version Thread to check trial status:--------------------------
 
             Wrapper.appConfigFile = InitAppCofig(ConfigFile)
@@ -460,9 +460,9 @@ Partial Public Class OneClickHelp
             ' A new StartThread replaces the earlier permit and reruns the license check.
             permit = New StartThread 'Instantiate a StartTestVersion object. Instantiate the Newly Defined Event Handler
             permit.IsShowReqLicense = False
-            permit.ThreadRun()    '/* START A NEW THREAD.
             '/* Add another handler to the list of handlers that have already been added to ThreadLicenseEvent
             AddHandler StartThread.ThreadLicenseEvent, New StartThread.ThreadLicenseEventEventHandler(AddressOf ThreadEventOccur)
+            permit.ThreadRun()    '/* START A NEW THREAD.
 
         Catch ex As Exception
             Dim st As String = System.Reflection.MethodBase.GetCurrentMethod.Name

@@ -21,8 +21,8 @@ Partial Public Class OneClickHelp
 			Common.licInfo = frmRequestLicense.RequestOrImportLicense()
 			permit = New StartThread
 			permit.IsShowReqLicense = False
-			permit.ThreadRun()
 			AddHandler StartThread.ThreadLicenseEvent, AddressOf ThreadEventOccur
+			permit.ThreadRun()
 		Catch ex As Exception
 			Dim _MethodName As String = MethodBase.GetCurrentMethod().Name
 			ShowError(hT("ErrorIn") & _MethodName & " " & hT("TTmnuBuyNow") + vbCrLf + hT("ErrorsDetails") & vbCrLf & ErrorDetails(ex), MessageType.Error, True, False, True)
@@ -31,7 +31,7 @@ Partial Public Class OneClickHelp
 
 	Private Sub LoadParametersFromUserConfig(ByVal project As String)
 		'(Загрузить параметры из конфигурационного файла (обычно параметры пользователя))
-		If project Is Nothing OrElse Not IO.File.Exists(project) OrElse IO.Path.GetExtension(project).ToLower <> ".1ch" Then Exit Sub
+		If project Is Nothing OrElse Not System.IO.File.Exists(project) OrElse System.IO.Path.GetExtension(project).ToLower <> ".1ch" Then Exit Sub
 		Logger.Wrapper.ProjectFile = project
 		Dim p = New frmPropertyGrid(project)
 		PropertyGrid = p.Project
@@ -116,7 +116,7 @@ Partial Public Class OneClickHelp
 		Try
 			' When the project file does not exist, GetDefaultProjectFileFile is called with
 			' its path before any value is written, and the form adopts that path.
-			If Not IO.File.Exists(project) Then
+			If Not System.IO.File.Exists(project) Then
 				LanvaVel.HtmlHelp.Common.GetDefaultProjectFileFile(project)
 				ProjectFile = project
 			End If
@@ -211,6 +211,10 @@ Partial Public Class OneClickHelp
 						Case 25, 200
 							tcProgramms.Height = 432
 							meHeightMin = 664
+						Case Is < 96
+							' Another font height (another system font) scales the 13-pixel sizes.
+							tcProgramms.Height = 218 * Me.AutoScaleDimensions.Height / 13
+							meHeightMin = 344 * Me.AutoScaleDimensions.Height / 13
 						Case Else
 							tcProgramms.Height = 216 * Me.AutoScaleDimensions.Height / 96
 							meHeightMin = 332 * Me.AutoScaleDimensions.Height / 96
@@ -286,7 +290,7 @@ Partial Public Class OneClickHelp
 				' Only the first dropped file is checked, and the extension test is
 				' case-sensitive. The form is cleared and the file enters the MRU list before
 				' loading.
-				If IO.Path.GetExtension(files(0)) = ".1ch" OrElse IO.Path.GetExtension(files(0)) = ".xml" OrElse IO.Path.GetExtension(files(0)) = ".config" Then
+				If System.IO.Path.GetExtension(files(0)) = ".1ch" OrElse System.IO.Path.GetExtension(files(0)) = ".xml" OrElse System.IO.Path.GetExtension(files(0)) = ".config" Then
 					mnuClearForms_Click("", Nothing)
 					MruList.AddNewFile(files(0))
 					Call LoadParametersFromUserConfig(files(0))

@@ -15,56 +15,6 @@ Imports OneClickHelp.Configuration
 Partial Public Class OneClickHelp
 	Inherits System.Windows.Forms.Form
 
-	Private TimePrevious As DateTime
-	Public ProjectFile As String
-	Public ConfigFile As String 'путь к файлу конфигурации
-	Private countFiles As Integer
-	Private countFolders As Integer
-	Private lang As String
-
-	Private oFE As DirectoryRecursionEngine.DirectoryEngine
-	Private permit As StartThread 'для ограничения срока
-	Private isCtrlDelete As Boolean
-
-	Private hT As Hashtable
-	Private hTer As Hashtable
-	Private Strings As Object
-	Private app As ApplicationConfig
-
-	Private PropertyGrid As Global.OneClickHelp.Configuration.PropertyGrid
-
-	Public WithEvents MruList As EvlevikRetail.Forms.MruList
-
-	Friend WithEvents pbBuild As System.Windows.Forms.PictureBox
-	Friend WithEvents sbMessages As System.Windows.Forms.StatusBarPanel
-	Friend WithEvents sbTime As System.Windows.Forms.StatusBarPanel
-	Friend WithEvents sbFiles As System.Windows.Forms.StatusBarPanel
-	Friend WithEvents sbFolders As System.Windows.Forms.StatusBarPanel
-	Friend WithEvents btnStopThread As Evritec.Forms.Controls.HoverGradientButton
-	Friend WithEvents tpDeCompilation As System.Windows.Forms.TabPage
-	Friend WithEvents btnRunDecompillation As System.Windows.Forms.Button
-	Friend WithEvents chkHxsCompilation As System.Windows.Forms.CheckBox
-	Friend WithEvents tpCollection As System.Windows.Forms.TabPage
-	Friend WithEvents btnRunCollection As System.Windows.Forms.Button
-	Friend WithEvents tpDirs2Help As System.Windows.Forms.TabPage
-	Friend WithEvents btnRunDir As System.Windows.Forms.Button
-	Friend WithEvents tpWord2Help As System.Windows.Forms.TabPage
-	Friend WithEvents txtChmCaption As TextBoxDragDrop.TextBoxDragDropControl
-	Friend WithEvents txtFileFolder As TextBoxDragDrop.TextBoxDragDropControl
-	Friend WithEvents txtFolderName As TextBoxDragDrop.TextBoxDragDropControl
-	Friend WithEvents txtProjectPath As TextBoxDragDrop.TextBoxDragDropControl
-	Friend WithEvents cmbCssFile As System.Windows.Forms.ComboBox
-	Friend WithEvents btnRun As System.Windows.Forms.Button
-	Friend WithEvents cmbHelpFormat As System.Windows.Forms.ComboBox
-	Friend WithEvents chkOpenHelp As System.Windows.Forms.CheckBox
-	Friend WithEvents tcProgramms As System.Windows.Forms.TabControl
-	Friend WithEvents tpChm2Word As System.Windows.Forms.TabPage
-	Friend WithEvents chkOpenWordFile As System.Windows.Forms.CheckBox
-	Friend WithEvents btnChm2Word As System.Windows.Forms.Button
-	Friend WithEvents txtRegexFile As TextBoxDragDrop.TextBoxDragDropControl
-	Friend WithEvents txtNavigationImages As TextBoxDragDrop.TextBoxDragDropControl
-	Friend WithEvents txtFilter As TextBoxDragDrop.TextBoxDragDropControl
-
 	''' <summary>
 	''' One handler serves all five run buttons. The work is chosen by the selected tab's Name,
 	''' not by the sender, so renaming a tab page breaks its case below.

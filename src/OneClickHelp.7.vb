@@ -515,9 +515,10 @@ Partial Public Class OneClickHelp
     Private Sub ThreadEventOccur(ByVal message As Boolean)
         If Not isConsoleMode Then
             Try
-                ' Invoke runs the handler on the UI thread. Any failure, such as the form having
-                ' no handle yet or being closed, is ignored.
-                Me.Invoke(New MarshalEventDelegate(AddressOf OnTestLicenseHandler), New Object() {message})
+                ' BeginInvoke queues the handler on the UI thread (Mono's Invoke would run it on
+                ' this one). Any failure, such as the form having no handle yet or being closed,
+                ' is ignored.
+                Me.BeginInvoke(New MarshalEventDelegate(AddressOf OnTestLicenseHandler), New Object() {message})
             Catch ex As Exception
             End Try
 
@@ -547,7 +548,7 @@ Partial Public Class OneClickHelp
     Private Sub ThreadEvenNewVersionOccur(ByVal message As Integer)
         If Not isConsoleMode Then
             Try
-                Me.Invoke(New MarshalEventNewVersionDelegate(AddressOf OnTestNewVersion), New Object() {message})
+                Me.BeginInvoke(New MarshalEventNewVersionDelegate(AddressOf OnTestNewVersion), New Object() {message})
             Catch ex As Exception
             End Try
         End If
