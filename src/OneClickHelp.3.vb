@@ -42,6 +42,8 @@ Partial Public Class OneClickHelp
 			isLoadParametersFromUserConfig = True
 
 			txtFileFolder.Text = PropertyGrid.FileFolder
+			txtFilter.Text = PropertyGrid.Filter
+			txtNavigationImages.Text = PropertyGrid.NavigationImagesPath
 			txtProjectPath.Text = PropertyGrid.ProjectPath
 			txtChmCaption.Text = PropertyGrid.ChmCaption
 			txtFolderName.Text = PropertyGrid.FolderName

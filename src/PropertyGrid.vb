@@ -57,14 +57,15 @@ Namespace Global.OneClickHelp.Configuration
     End Class
 
     ''' <summary>
-    ''' Shows a project's settings in a property grid; each change is written into the project file.
+    ''' Shows a project's settings in a property grid; they are written into the project file as the
+    ''' window closes.
     ''' </summary>
     Public Class frmPropertyGrid
         Inherits Form
 
         Public Project As PropertyGrid
         Private _projectFile As String
-        Friend WithEvents grid As New System.Windows.Forms.PropertyGrid With {.Dock = DockStyle.Fill, .Name = "grid"}
+        Friend ReadOnly grid As New System.Windows.Forms.PropertyGrid With {.Dock = DockStyle.Fill, .Name = "grid"}
 
         Public Sub New()
             Size = New Size(520, 560)
@@ -90,8 +91,11 @@ Namespace Global.OneClickHelp.Configuration
             Text = IO.Path.GetFileName(projectFile)
         End Sub
 
-        Private Sub grid_PropertyValueChanged(ByVal s As Object, ByVal e As PropertyValueChangedEventArgs) Handles grid.PropertyValueChanged
-            Project.Save(_projectFile, e.ChangedItem.PropertyDescriptor.Name)
+        ''' <summary>Writes what the user changed back into the project file.</summary>
+        Private Sub frmPropertyGrid_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+            For Each p As PropertyInfo In Project.GetType.GetProperties
+                Project.Save(_projectFile, p.Name)
+            Next
         End Sub
 
     End Class

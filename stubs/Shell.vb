@@ -5,14 +5,26 @@ Namespace EvlevikRetail.Common.Shell
 
         ''' <summary>Opens a file, folder or address with the program the system has for it.</summary>
         Public Sub ExecuteFile(ByVal fileName As String, ByVal style As Integer)
-            Process.Start(New ProcessStartInfo(fileName) With {.UseShellExecute = True, .WindowStyle = CType(style, ProcessWindowStyle)})
+            Process.Start(New ProcessStartInfo(Native(fileName)) With {.UseShellExecute = True, .WindowStyle = CType(style, ProcessWindowStyle)})
         End Sub
 
         ''' <summary>Starts a program with its arguments, waiting for its end when wait is set.</summary>
         Public Sub RunAppWait(ByVal program As String, ByVal arguments As String, ByVal style As Integer, ByVal wait As Boolean)
-            Dim p As Process = Process.Start(New ProcessStartInfo(program, arguments) With {.UseShellExecute = True, .WindowStyle = CType(style, ProcessWindowStyle)})
+            ' The started program reads its command line as it is written, quotes included, as on
+            ' Windows: Mono would take the quotes away, unless they are escaped.
+            If IsUnix() Then arguments = arguments.Replace("""", "\""")
+            Dim p As Process = Process.Start(New ProcessStartInfo(Native(program), arguments) With {.UseShellExecute = True, .WindowStyle = CType(style, ProcessWindowStyle)})
             If wait AndAlso p IsNot Nothing Then p.WaitForExit()
         End Sub
+
+        Private Function IsUnix() As Boolean
+            Return Environment.OSVersion.Platform = PlatformID.Unix
+        End Function
+
+        ''' <summary>A path written with backslashes, as the program writes them, in this system's form.</summary>
+        Private Function Native(ByVal fileName As String) As String
+            Return If(IsUnix() AndAlso Not fileName.Contains("://"), fileName.Replace("\"c, "/"c), fileName)
+        End Function
 
     End Module
 

@@ -16,6 +16,9 @@ Public Module Ui
         Directory.CreateDirectory(Home)
         Environment.SetEnvironmentVariable("USERPROFILE", Home)
         Dim t As New Thread(Sub()
+                                Dim watch As New Windows.Forms.Timer With {.Interval = 300}
+                                AddHandler watch.Tick, AddressOf CloseUnexpectedMessages
+                                watch.Start()
                                 For Each a As Action In Work.GetConsumingEnumerable
                                     a()
                                 Next
@@ -38,7 +41,20 @@ Public Module Ui
                      End Sub)
             done.Wait()
         End Using
+        If failure Is Nothing AndAlso Unexpected.Count > 0 Then failure = New Exception("Message shown: " & String.Join(" | ", Unexpected))
+        Unexpected.Clear()
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ''' <summary>The texts of the message boxes no test waited for; they fail the test that showed them.</summary>
+    Public ReadOnly Unexpected As New List(Of String)
+    Private _expecting As Boolean
+
+    Private Sub CloseUnexpectedMessages(ByVal sender As Object, ByVal e As EventArgs)
+        If _expecting Then Return
+        For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Visible AndAlso o.GetType.Name.Contains("MessageBox")).ToList
+            Unexpected.Add(MessageText(f))
+        Next
     End Sub
 
     ''' <summary>The main window, opened (Load run) at its first use.</summary>
@@ -63,5 +79,65 @@ Public Module Ui
         Loop While Date.Now < until
         Return condition Is Nothing
     End Function
+
+    ''' <summary>
+    ''' Hands the next window that opens over the main one (a dialog, a message box) to answer,
+    ''' on the window thread, while the action runs.
+    ''' </summary>
+    Public Sub WithDialog(ByVal answer As Action(Of Form), ByVal action As Action)
+        Dim t As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o IsNot _window AndAlso o.Visible)
+                               If f Is Nothing Then Return
+                               t.Stop()
+                               Try
+                                   answer(f)
+                               Catch ex As Exception
+                                   Unexpected.Add("No answer to " & f.Text & ": " & ex.Message)
+                                   f.Close()
+                               End Try
+                           End Sub
+        t.Start()
+        _expecting = True
+        Try
+            action()
+        Finally
+            _expecting = False
+            t.Stop()
+            t.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>Answers a file dialog with the file name, as a user types it and presses Save or Open.</summary>
+    Public Function FileName(ByVal name As String) As Action(Of Form)
+        Return Sub(f)
+                   Dim all = Descendants(f)
+                   all.OfType(Of ComboBox).First(Function(c) c.GetType Is GetType(ComboBox) AndAlso Not c.Text.Contains("(*.")).Text = name
+                   all.OfType(Of Button).First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>The text of a message box, which it closes.</summary>
+    Public Function MessageText(ByVal f As Form) As String
+        Dim field = f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim text As String = If(field Is Nothing, f.Text, CStr(field.GetValue(f)))
+        f.Close()
+        Return text
+    End Function
+
+    Public Function Descendants(ByVal c As Control) As List(Of Control)
+        Dim all As New List(Of Control)
+        For Each k As Control In c.Controls
+            all.Add(k)
+            all.AddRange(Descendants(k))
+        Next
+        Return all
+    End Function
+
+    ''' <summary>Drops the files on the control, as a user drags them from a file manager.</summary>
+    Public Sub Drop(ByVal target As Control, ByVal ParamArray files As String())
+        Dim e As New DragEventArgs(New DataObject(DataFormats.FileDrop, files), 0, 0, 0, DragDropEffects.All, DragDropEffects.All)
+        GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {e})
+    End Sub
 
 End Module
