@@ -4,6 +4,7 @@
 here="$(cd "$(dirname "$0")" && pwd)"
 exe="$here/src/bin/Debug/net48/OneClickHelp.exe"
 [ -f "$exe" ] || dotnet build "$here/src/WordHtmlHelp.vbproj" -v q -nologo >&2 || exit 1
+export PATH="$here/stubs/tools:$PATH"
 export USERPROFILE="${USERPROFILE:-$HOME}" MONO_IOMAP=all MONO_HELP_VIEWER="${MONO_HELP_VIEWER:-xchm}"
 case "${LANG:-C}" in C|C.*|POSIX) export LANG=en_US.UTF-8 ;; esac
 # The program reads its command line as Windows writes it, a project's path in quotes.

@@ -25,6 +25,11 @@ Namespace EvlevikRetail.Common.RegexExp
             Return If(firstGroup, m.Groups(1).Value, m.Value)
         End Function
 
+        ''' <summary>The text with every match of pattern replaced ($1… name the groups).</summary>
+        Public Function ReplaceAll(ByVal pattern As String, ByVal replacement As String) As String
+            Return Regex.Replace(_text, pattern, replacement)
+        End Function
+
     End Class
 
 End Namespace
