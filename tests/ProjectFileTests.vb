@@ -36,6 +36,16 @@ Public Class ProjectFileTests
         Return file
     End Function
 
+    ''' <summary>Sets keys (key, value, key, value…) of a section of a project.</summary>
+    Friend Shared Sub SetValues(ByVal file As String, ByVal section As String, ByVal ParamArray pairs As String())
+        Dim doc As New XmlDocument
+        doc.Load(file)
+        For i As Integer = 0 To pairs.Length - 1 Step 2
+            CType(doc.SelectSingleNode("/configuration/" & section & "/add[@key='" & pairs(i) & "']"), XmlElement).SetAttribute("value", pairs(i + 1))
+        Next
+        doc.Save(file)
+    End Sub
+
     <Fact>
     Public Sub SaveAsWritesTheFormIntoANewProjectAndAddsItsExtension()
         Ui.Run(Sub()

@@ -6,6 +6,8 @@ Imports System.Threading
 ''' holds the one main window the tests share (its FormClosed handler ends the process, so it is
 ''' never closed). The user's files go into a fresh folder given as USERPROFILE.
 ''' </summary>
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Module Ui
 
     Public ReadOnly Home As String = Path.Combine(Path.GetTempPath, "oneclickhelp-tests-" & Process.GetCurrentProcess.Id)
@@ -15,6 +17,12 @@ Public Module Ui
     Sub New()
         Directory.CreateDirectory(Home)
         Environment.SetEnvironmentVariable("USERPROFILE", Home)
+        ' The help compilers are called by name, as on Windows: their stand-ins are on the PATH.
+        Dim root As String = AppDomain.CurrentDomain.BaseDirectory
+        Do Until Directory.Exists(Path.Combine(root, "stubs", "tools"))
+            root = Path.GetDirectoryName(root.TrimEnd("/"c))
+        Loop
+        Environment.SetEnvironmentVariable("PATH", Path.Combine(root, "stubs", "tools") & Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
         Dim t As New Thread(Sub()
                                 Dim watch As New Windows.Forms.Timer With {.Interval = 300}
                                 AddHandler watch.Tick, AddressOf CloseUnexpectedMessages
