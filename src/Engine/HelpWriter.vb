@@ -90,7 +90,7 @@ Namespace Global.DirectoryRecursionEngine
                     WriteHxS(folder, name, title, toc, lang)
                     Return WriteChm(folder, name, title, toc, lang)
                 Case 3
-                    Return WriteHtml(folder, "index.htm", title, toc, ".htm")
+                    Return WriteHtml(folder, "index.htm", title, toc, Nothing)
                 Case 4
                     For Each e As TocEntry In TocEntry.Flatten(toc).Where(Function(t) t.Page <> "")
                         Dim page As String = Path.Combine(folder, e.Page)
@@ -200,7 +200,7 @@ Namespace Global.DirectoryRecursionEngine
 
         Private Shared Function Links(ByVal entries As List(Of TocEntry), ByVal extension As String) As String
             Return "<ul>" & vbCrLf & String.Concat(entries.Select(Function(e) "<li>" &
-                If(e.Page <> "", "<a href=""" & Attr(Path.ChangeExtension(e.Page, extension)) & """>" & Attr(e.Title) & "</a>", Attr(e.Title)) &
+                If(e.Page <> "", "<a href=""" & Attr(If(extension Is Nothing, e.Page, Path.ChangeExtension(e.Page, extension))) & """>" & Attr(e.Title) & "</a>", Attr(e.Title)) &
                 If(e.Children.Count > 0, Links(e.Children, extension), "") & "</li>" & vbCrLf)) & "</ul>" & vbCrLf
         End Function
 

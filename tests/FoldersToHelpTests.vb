@@ -1,0 +1,92 @@
+Imports EventType = DirectoryRecursionEngine.DirectoryEngine.EventType
+
+''' <summary>Folders to Help: a folder tree of pages becomes help whose TOC follows the folders.</summary>
+Public Class FoldersToHelpTests
+
+    ''' <summary>A tree: a.htm, Guide/b.htm, Guide/c.htm, Ref/d.htm, Ref/Deep/e.htm, Ref/notes.txt.</summary>
+    Private Shared Function Tree() As String
+        Dim root As String = WordToHelpTests.NewFolder()
+        For Each f As String In {"a.htm", "Guide/b.htm", "Guide/c.htm", "Ref/d.htm", "Ref/Deep/e.htm"}
+            Dim file As String = Path.Combine(root, f)
+            Directory.CreateDirectory(Path.GetDirectoryName(file))
+            IO.File.WriteAllText(file, "<html><head><title>Page " & Path.GetFileNameWithoutExtension(f).ToUpper & "</title></head><body><p>" & f & "</p></body></html>")
+        Next
+        IO.File.WriteAllText(Path.Combine(root, "Ref", "notes.txt"), "notes")
+        Return root
+    End Function
+
+    Private Shared Function Build(ByVal root As String, Optional ByVal filter As String = ".htm*", Optional ByVal depth As String = "99", Optional ByVal folderName As String = "",
+                                  Optional ByVal project As String = Nothing, Optional ByVal onEvent As Action(Of DirectoryRecursionEngine.DirectoryEngine, EventType) = Nothing) As Engine
+        Dim run As Engine = Nothing
+        Ui.Run(Sub()
+                   run = New Engine(root, filter, If(project, ProjectFileTests.NewProject("tree.1ch")))
+                   run.Run("Folders to Help", root, caption:="Tree", format:=3, depth:=depth, folderName:=folderName, filter:=filter,
+                           onEvent:=If(onEvent Is Nothing, Nothing, Sub(type, message) onEvent(run.Engine, type)))
+               End Sub)
+        Return run
+    End Function
+
+    Private Shared Function Links(ByVal root As String) As String()
+        Return Text.RegularExpressions.Regex.Matches(IO.File.ReadAllText(Path.Combine(root, "_help", "index.htm")), "<li>(?:<a href=""([^""]+)"">)?([^<]+)").Cast(Of Text.RegularExpressions.Match) _
+            .Select(Function(m) If(m.Groups(1).Success, m.Groups(1).Value, m.Groups(2).Value)).ToArray
+    End Function
+
+    <Fact>
+    Public Sub TheFoldersTabBuildsAChmWhoseTocFollowsTheFolders()
+        Dim root As String = Tree()
+        Ui.Run(Sub()
+                   Dim w = Ui.Window
+                   w.mnuClearForms.PerformClick()
+                   w.tcProgramms.SelectedIndex = 2
+                   w.txtProjectPath.Text = root
+                   w.txtChmCaption.Text = "Tree"
+                   w.cmbHelpFormat.SelectedIndex = 0
+                   w.btnRunDir.PerformClick()
+                   Assert.EndsWith("5", w.sbFiles.Text)
+                   Assert.EndsWith("3", w.sbFolders.Text)
+               End Sub)
+        Assert.Equal({"Page A", "Guide", "Page B", "Page C", "Ref", "Page D", "Deep", "Page E"}, WordToHelpTests.Names(Path.Combine(root, "_help", "Tree.hhc")))
+        Assert.Contains("/Ref/Deep/e.htm", WordToHelpTests.ChmFiles(Path.Combine(root, "_help", "Tree.chm")))
+        Assert.Equal("<html><head><title>Page A</title></head><body><p>a.htm</p></body></html>", IO.File.ReadAllText(Path.Combine(root, "a.htm")))
+    End Sub
+
+    <Fact>
+    Public Sub TheFilterAndTheDepthChooseTheFilesTaken()
+        Dim root As String = Tree()
+        Build(root, filter:="*.txt, a.htm", depth:="1")
+        Assert.Equal({"a.htm", "Ref", "Ref/notes.txt"}, Links(root))
+    End Sub
+
+    <Fact>
+    Public Sub TheFolderNameFileGivesFoldersAndPagesOtherCaptions()
+        Dim root As String = Tree()
+        Dim names As String = Path.Combine(WordToHelpTests.NewFolder(), "names.txt")
+        IO.File.WriteAllLines(names, {"Guide=User guide", "d.htm=Reference"})
+        Build(root, folderName:=names)
+        Dim index As String = IO.File.ReadAllText(Path.Combine(root, "_help", "index.htm"))
+        Assert.Contains("<li>User guide<ul>", index)
+        Assert.Contains(">Reference</a>", index)
+    End Sub
+
+    <Fact>
+    Public Sub NavigationLinksThePagesInTocOrder()
+        Dim root As String = Tree()
+        Dim project As String = ProjectFileTests.NewProject("nav.1ch")
+        ProjectFileTests.SetValues(project, "BackHomeNext", "HeaderOn", "True", "FooterOn", "False", "Navigation", "True")
+        Build(root, project:=project)
+        Dim c As String = IO.File.ReadAllText(Path.Combine(root, "_help", "Guide", "c.htm"))
+        Assert.Contains("<a class=""back"" href=""b.htm"">Back</a> <a class=""home"" href=""../a.htm"">Home</a> <a class=""next"" href=""../Ref/d.htm"">Next</a>", c)
+        Assert.Equal(1, Text.RegularExpressions.Regex.Matches(c, "class=""navigation""").Count)
+    End Sub
+
+    <Fact>
+    Public Sub StopEndsTheWalkBetweenFiles()
+        Dim root As String = Tree()
+        Dim run As Engine = Build(root, onEvent:=Sub(engine, type) If type = EventType.Files Then engine.StopRecursion())
+        Assert.Equal("The build was stopped.", run.Message(EventType.SysMSG))
+        Assert.Equal(1, run.Events.Where(Function(e) e.Item1 = EventType.Files).Count)
+        Assert.Null(run.Message(EventType.End))
+        Assert.False(IO.File.Exists(Path.Combine(root, "_help", "index.htm")))
+    End Sub
+
+End Class
