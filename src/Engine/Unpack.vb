@@ -21,7 +21,10 @@ Namespace Global.DirectoryRecursionEngine
                     Throw New ArgumentException(_source & " is no CHM or HxS file.")
             End Select
             ' The CHM's own system files (#SYSTEM, $FIftiMain…) are not pages of the help.
-            For Each f As String In Directory.GetFiles(folder, "*", SearchOption.AllDirectories).Where(Function(x) "#$".Contains(Path.GetFileName(x)(0)))
+            For Each d As String In Directory.GetDirectories(folder).Where(Function(x) Path.GetFileName(x).StartsWith("$"))
+                Directory.Delete(d, True)
+            Next
+            For Each f As String In Directory.GetFiles(folder).Where(Function(x) "#$".Contains(Path.GetFileName(x)(0)))
                 File.Delete(f)
             Next
             Dim count As Integer = If(Directory.Exists(folder), Directory.GetFiles(folder, "*", SearchOption.AllDirectories).Length, 0)
