@@ -1,12 +1,18 @@
 #!/usr/bin/env bash
-# Starts OneClickHelp here: under Mono, with Xvfb when there is no display. Builds it first when
-# it is not built. Arguments are those of OneClickHelp.exe: "project.1ch", or /go /p:"project.1ch".
+# Starts OneClickHelp here: under Mono, with Xvfb when there is no display, beside the licence and
+# update service stand-in. Builds them first when they are not built. Arguments are those of
+# OneClickHelp.exe: "project.1ch", or /go /p:"project.1ch".
+# ONECLICKHELP_LATEST=version makes the service answer that this is the program's latest version.
 here="$(cd "$(dirname "$0")" && pwd)"
 exe="$here/src/bin/Debug/net48/OneClickHelp.exe"
+service="$here/stubs/LicenseService/bin/Debug/net48/LicenseService.exe"
 [ -f "$exe" ] || dotnet build "$here/src/WordHtmlHelp.vbproj" -v q -nologo >&2 || exit 1
+[ -f "$service" ] || dotnet build "$here/stubs/LicenseService/LicenseService.vbproj" -v q -nologo >&2 || exit 1
 export PATH="$here/stubs/tools:$PATH"
 export USERPROFILE="${USERPROFILE:-$HOME}" MONO_IOMAP=all MONO_HELP_VIEWER="${MONO_HELP_VIEWER:-xchm}"
 case "${LANG:-C}" in C|C.*|POSIX) export LANG=en_US.UTF-8 ;; esac
+# The service answers at the address of the program's settings and ends with the program.
+mono "$service" --parent $$ ${ONECLICKHELP_LATEST:+OneClickHelpVersion=$ONECLICKHELP_LATEST} >"${TMPDIR:-/tmp}/oneclickhelp-service.log" 2>&1 &
 # The program reads its command line as Windows writes it, a project's path in quotes.
 args=()
 for a in "$@"; do

@@ -117,6 +117,7 @@ Namespace EvlevikRetail.Forms
             Dim ok As New Button With {.Text = "OK", .DialogResult = DialogResult.OK, .Bounds = New Rectangle(420, 290, 80, 25)}
             Controls.AddRange({pic, lblInfo, txtMoreInfo, ok})
             AcceptButton = ok
+            ActiveControl = ok
             MyBase.OnLoad(e)
         End Sub
 

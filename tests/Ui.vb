@@ -23,6 +23,15 @@ Public Module Ui
             root = Path.GetDirectoryName(root.TrimEnd("/"c))
         Loop
         Environment.SetEnvironmentVariable("PATH", Path.Combine(root, "stubs", "tools") & Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
+        ' The licence and update service stand-in, at the address of the program's settings (the
+        ' test host does not read the program's app.config); its latest version of the program is
+        ' the running one, and it ends with the tests.
+        Dim settings = WordHtmlHelp.My.MySettings.Default
+        If settings.OneClickHelp_RemoteReference_Service <> settings.OneClickHelp_localhost_Service Then settings("OneClickHelp_RemoteReference_Service") = settings.OneClickHelp_localhost_Service
+        Process.Start(New ProcessStartInfo("sh", "-c 'exec mono " & Path.Combine(root, "stubs", "LicenseService", "bin", "Debug", "net48", "LicenseService.exe") & " --parent " &
+            Process.GetCurrentProcess.Id & " OneClickHelpVersion=" & GetType(OneClickHelp).Assembly.GetName.Version.ToString & " > /dev/null 2>&1'") With {
+            .UseShellExecute = False})
+        Thread.Sleep(1000)
         Dim t As New Thread(Sub()
                                 Dim watch As New Windows.Forms.Timer With {.Interval = 300}
                                 AddHandler watch.Tick, AddressOf CloseUnexpectedMessages
@@ -89,13 +98,14 @@ Public Module Ui
     End Function
 
     ''' <summary>
-    ''' Hands the next window that opens over the main one (a dialog, a message box) to answer,
+    ''' Hands the next window that opens over those already open (a dialog, a message box) to answer,
     ''' on the window thread, while the action runs.
     ''' </summary>
     Public Sub WithDialog(ByVal answer As Action(Of Form), ByVal action As Action)
+        Dim before As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList
         Dim t As New Windows.Forms.Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
-                               Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o IsNot _window AndAlso o.Visible)
+                               Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) Not before.Contains(o) AndAlso o.Visible)
                                If f Is Nothing Then Return
                                t.Stop()
                                Try
@@ -106,11 +116,12 @@ Public Module Ui
                                End Try
                            End Sub
         t.Start()
+        Dim expecting As Boolean = _expecting
         _expecting = True
         Try
             action()
         Finally
-            _expecting = False
+            _expecting = expecting
             t.Stop()
             t.Dispose()
         End Try
