@@ -122,6 +122,19 @@ Namespace Global.DirectoryRecursionEngine
             End Try
         End Sub
 
+        ''' <summary>
+        ''' Opens a document in Word and saves it as target in Word's format (10 filtered HTML, 0 a
+        ''' Word document), as on Windows; here the Word stand-in answers.
+        ''' </summary>
+        Private Shared Sub SaveWithWord(ByVal source As String, ByVal target As String, ByVal format As Integer)
+            Dim word As Object = CreateObject("Word.Application")
+            word.Visible = False
+            Dim doc As Object = word.Documents.Open(source)
+            doc.SaveAs(target, format)
+            doc.Close()
+            word.Quit()
+        End Sub
+
         ''' <summary>Runs a command-line tool in a folder and gives back what it wrote.</summary>
         Private Shared Function RunTool(ByVal tool As String, ByVal arguments As String, ByVal folder As String) As String
             Dim info As New ProcessStartInfo(tool, arguments) With {.UseShellExecute = False, .WorkingDirectory = folder,

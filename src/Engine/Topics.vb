@@ -25,12 +25,7 @@ Namespace Global.DirectoryRecursionEngine
                 Else
                     work = Path.Combine(Path.GetTempPath, "oneclickhelp-" & Guid.NewGuid.ToString("N"))
                     Dim saved As String = Path.Combine(work, name & ".htm")
-                    Dim word As Object = CreateObject("Word.Application")
-                    word.Visible = False
-                    Dim doc As Object = word.Documents.Open(_source)
-                    doc.SaveAs(saved, 10)
-                    doc.Close()
-                    word.Quit()
+                    SaveWithWord(_source, saved, 10)
                     html = ReadHtml(saved)
                     pictures = work
                 End If

@@ -164,12 +164,7 @@ Namespace Global.DirectoryRecursionEngine
                 IO.File.WriteAllText(htm, text, New UTF8Encoding(False))
                 Raise("Saving " & name & ".doc", EventType.Caption)
                 Dim doc As String = Path.Combine(output, name & ".doc")
-                Dim word As Object = CreateObject("Word.Application")
-                word.Visible = False
-                Dim document As Object = word.Documents.Open(htm)
-                document.SaveAs(doc, 0)
-                document.Close()
-                word.Quit()
+                SaveWithWord(htm, doc, 0)
                 Return doc
             Finally
                 Directory.Delete(work, True)
