@@ -6,7 +6,7 @@ Public Class ChmToWordTests
 
     ''' <summary>The text of a Word document, as LibreOffice reads it.</summary>
     Private Shared Function DocText(ByVal doc As String) As String
-        Dim folder As String = WordToHelpTests.NewFolder()
+        Dim folder As String = Ui.NewFolder()
         Dim p As Process = Process.Start(New ProcessStartInfo("soffice", "-env:UserInstallation=file://" & folder & "/profile --headless --convert-to txt:Text --outdir """ & folder & """ """ & doc & """") With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
         p.StandardOutput.ReadToEnd()
@@ -16,7 +16,7 @@ Public Class ChmToWordTests
 
     ''' <summary>A CHM compiled from pages a.htm, b.htm, c.htm (headings A, B, C) whose TOC lists them as C, A, B.</summary>
     Private Shared Function ChmInOtherOrder() As String
-        Dim folder As String = WordToHelpTests.NewFolder()
+        Dim folder As String = Ui.NewFolder()
         For Each n As String In {"a", "b", "c"}
             IO.File.WriteAllText(Path.Combine(folder, n & ".htm"), "<html><body><h1>Heading " & n.ToUpper & "</h1><p>Text " & n & "</p></body></html>")
         Next
@@ -34,8 +34,8 @@ Public Class ChmToWordTests
 
     <Fact>
     Public Sub TheChmToWordTabMakesADocumentOfThePagesInTocOrder()
-        Dim chm As String = DecompilationTests.Help(WordToHelpTests.NewFolder(), "book", 0, 1, "Alpha", 1, "Beta", 1, "Gamma")
-        Dim output As String = WordToHelpTests.NewFolder()
+        Dim chm As String = DecompilationTests.Help(Ui.NewFolder(), "book", 0, 1, "Alpha", 1, "Beta", 1, "Gamma")
+        Dim output As String = Ui.NewFolder()
         Ui.Run(Sub()
                    Dim w = Ui.Window
                    w.mnuClearForms.PerformClick()
@@ -51,7 +51,7 @@ Public Class ChmToWordTests
 
     <Fact>
     Public Sub ThePagesFollowTheTocNotTheirNames()
-        Dim output As String = WordToHelpTests.NewFolder()
+        Dim output As String = Ui.NewFolder()
         Convert(ChmInOtherOrder(), output)
         Assert.Matches("(?s)Heading C.*Heading A.*Heading B", IO.File.ReadAllText(Path.Combine(output, "order.htm")))
         Assert.True(IO.File.Exists(Path.Combine(output, "order.doc")))
@@ -59,9 +59,9 @@ Public Class ChmToWordTests
 
     <Fact>
     Public Sub TheRegexFileReplacementsAreMadeInOrder()
-        Dim regexFile As String = Path.Combine(WordToHelpTests.NewFolder(), "re.txt")
+        Dim regexFile As String = Path.Combine(Ui.NewFolder(), "re.txt")
         IO.File.WriteAllLines(regexFile, {"Heading (\w)" & vbTab & "Part $1", "Part A" & vbTab & "First part"})
-        Dim output As String = WordToHelpTests.NewFolder()
+        Dim output As String = Ui.NewFolder()
         Convert(ChmInOtherOrder(), output, regexFile)
         Dim joined As String = IO.File.ReadAllText(Path.Combine(output, "order.htm"))
         Assert.Contains("First part", joined)
@@ -71,16 +71,16 @@ Public Class ChmToWordTests
 
     <Fact>
     Public Sub ALineThatIsNoPatternEndsInAnErrorNamingIt()
-        Dim regexFile As String = Path.Combine(WordToHelpTests.NewFolder(), "bad.txt")
+        Dim regexFile As String = Path.Combine(Ui.NewFolder(), "bad.txt")
         IO.File.WriteAllLines(regexFile, {"(unclosed" & vbTab & "x"})
-        Dim run As Engine = Convert(ChmInOtherOrder(), WordToHelpTests.NewFolder(), regexFile)
+        Dim run As Engine = Convert(ChmInOtherOrder(), Ui.NewFolder(), regexFile)
         Assert.Contains("(unclosed", run.Message(EventType.Error))
         Assert.Null(run.Message(EventType.End))
     End Sub
 
     <Fact>
     Public Sub TheWindowRefusesAFileThatIsNoChm()
-        Dim text As String = Path.Combine(WordToHelpTests.NewFolder(), "notes.txt")
+        Dim text As String = Path.Combine(Ui.NewFolder(), "notes.txt")
         IO.File.WriteAllText(text, "notes")
         Dim shown As String = Nothing
         Ui.Run(Sub()
@@ -88,7 +88,7 @@ Public Class ChmToWordTests
                    w.mnuClearForms.PerformClick()
                    w.tcProgramms.SelectedIndex = 1
                    w.txtFileFolder.Text = text
-                   w.txtProjectPath.Text = WordToHelpTests.NewFolder()
+                   w.txtProjectPath.Text = Ui.NewFolder()
                    Ui.WithDialog(Sub(f) shown = Ui.MessageText(f), Sub() w.btnChm2Word.PerformClick())
                End Sub)
         Assert.Equal("Choose an existing CHM or HxS file.", shown)

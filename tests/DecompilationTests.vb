@@ -6,15 +6,15 @@ Public Class DecompilationTests
 
     ''' <summary>A help file built by the program from a page of the headings given, in the format given (0 CHM, 1 HxS).</summary>
     Friend Shared Function Help(ByVal folder As String, ByVal name As String, ByVal format As Integer, ByVal ParamArray headings As Object()) As String
-        Dim source As String = WordToHelpTests.Page(WordToHelpTests.NewFolder(), name & ".htm", headings)
+        Dim source As String = WordToHelpTests.Page(Ui.NewFolder(), name & ".htm", headings)
         Ui.Run(Sub() Call New Engine(source, "", ProjectFileTests.NewProject(name & ".1ch")).Run("Word to Help", folder, caption:=name, format:=format))
         Return Path.Combine(folder, name & If(format = 1, ".HxS", ".chm"))
     End Function
 
     <Fact>
     Public Sub TheDecompilationTabUnpacksAChmIntoItsPagesAndAProject()
-        Dim chm As String = Help(WordToHelpTests.NewFolder(), "unpacked", 0, 1, "One", 2, "Two")
-        Dim output As String = Path.Combine(WordToHelpTests.NewFolder(), "out")
+        Dim chm As String = Help(Ui.NewFolder(), "unpacked", 0, 1, "One", 2, "Two")
+        Dim output As String = Path.Combine(Ui.NewFolder(), "out")
         Ui.Run(Sub()
                    Dim w = Ui.Window
                    w.mnuClearForms.PerformClick()
@@ -34,7 +34,7 @@ Public Class DecompilationTests
 
     <Fact>
     Public Sub TheCollectionTabJoinsTheChmsUnderAMasterWhoseTocMergesEach()
-        Dim folder As String = WordToHelpTests.NewFolder()
+        Dim folder As String = Ui.NewFolder()
         Help(folder, "first", 0, 1, "One")
         Help(folder, "second", 0, 1, "Two")
         Ui.Run(Sub()
@@ -55,8 +55,8 @@ Public Class DecompilationTests
 
     <Fact>
     Public Sub AnHxsComesBackIntoItsPages()
-        Dim hxs As String = Help(WordToHelpTests.NewFolder(), "roundtrip", 1, 1, "One")
-        Dim output As String = WordToHelpTests.NewFolder()
+        Dim hxs As String = Help(Ui.NewFolder(), "roundtrip", 1, 1, "One")
+        Dim output As String = Ui.NewFolder()
         Dim run As Engine = Nothing
         Ui.Run(Sub() run = New Engine(hxs, ".hxs", ProjectFileTests.NewProject("rt.1ch")).Run("Decompilation", output))
         Assert.Null(run.Message(EventType.Error))
@@ -65,8 +65,8 @@ Public Class DecompilationTests
 
     <Fact>
     Public Sub WithHxsCompilationTheUnpackedPagesBecomeAnHxs()
-        Dim chm As String = Help(WordToHelpTests.NewFolder(), "tohxs", 0, 1, "One", 1, "Two")
-        Dim output As String = WordToHelpTests.NewFolder()
+        Dim chm As String = Help(Ui.NewFolder(), "tohxs", 0, 1, "One", 1, "Two")
+        Dim output As String = Ui.NewFolder()
         Ui.Run(Sub() Call New Engine(chm, ".chm", ProjectFileTests.NewProject("h.1ch")).Run("Decompilation", output, hxs:=True))
         Using zip As ZipArchive = ZipFile.OpenRead(Path.Combine(output, "tohxs.HxS"))
             Assert.Contains("tohxs_002.htm", zip.Entries.Select(Function(e) e.FullName))
@@ -76,7 +76,7 @@ Public Class DecompilationTests
 
     <Fact>
     Public Sub AFolderWithoutHelpFilesEndsInAnError()
-        Dim folder As String = WordToHelpTests.NewFolder()
+        Dim folder As String = Ui.NewFolder()
         Dim run As Engine = Nothing
         Ui.Run(Sub() run = New Engine(folder, ".chm, .hxs", ProjectFileTests.NewProject("e.1ch")).Run("Collection", folder))
         Assert.StartsWith("There is no .chm or .hxs file in", run.Message(EventType.Error))

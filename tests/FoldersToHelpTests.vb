@@ -5,7 +5,7 @@ Public Class FoldersToHelpTests
 
     ''' <summary>A tree: a.htm, Guide/b.htm, Guide/c.htm, Ref/d.htm, Ref/Deep/e.htm, Ref/notes.txt.</summary>
     Private Shared Function Tree() As String
-        Dim root As String = WordToHelpTests.NewFolder()
+        Dim root As String = Ui.NewFolder()
         For Each f As String In {"a.htm", "Guide/b.htm", "Guide/c.htm", "Ref/d.htm", "Ref/Deep/e.htm"}
             Dim file As String = Path.Combine(root, f)
             Directory.CreateDirectory(Path.GetDirectoryName(file))
@@ -60,7 +60,7 @@ Public Class FoldersToHelpTests
     <Fact>
     Public Sub TheFolderNameFileGivesFoldersAndPagesOtherCaptions()
         Dim root As String = Tree()
-        Dim names As String = Path.Combine(WordToHelpTests.NewFolder(), "names.txt")
+        Dim names As String = Path.Combine(Ui.NewFolder(), "names.txt")
         IO.File.WriteAllLines(names, {"Guide=User guide", "d.htm=Reference"})
         Build(root, folderName:=names)
         Dim index As String = IO.File.ReadAllText(Path.Combine(root, "_help", "index.htm"))

@@ -4,12 +4,6 @@ Imports WordHtmlHelp
 ''' <summary>Project files and settings, through the main window as a user works with them.</summary>
 Public Class ProjectFileTests
 
-    Private Shared Function NewFolder() As String
-        Dim d As String = Path.Combine(Ui.Home, "p" & Guid.NewGuid.ToString("N").Substring(0, 8))
-        Directory.CreateDirectory(d)
-        Return d
-    End Function
-
     Friend Shared Function Value(ByVal file As String, ByVal section As String, ByVal key As String) As String
         Dim doc As New XmlDocument
         doc.Load(file)
@@ -19,7 +13,7 @@ Public Class ProjectFileTests
 
     ''' <summary>A project made as the program makes a new one, with the given ProjectSettings values.</summary>
     Friend Shared Function NewProject(ByVal name As String, ByVal ParamArray settings As String()) As String
-        Dim file As String = Path.Combine(NewFolder(), name)
+        Dim file As String = Path.Combine(Ui.NewFolder(), name)
         LanvaVel.HtmlHelp.Common.GetDefaultProjectFileFile(file)
         Dim doc As New XmlDocument
         doc.Load(file)
@@ -51,7 +45,7 @@ Public Class ProjectFileTests
         Ui.Run(Sub()
                    Dim w = Ui.Window
                    w.mnuClearForms.PerformClick()
-                   Dim dir As String = NewFolder()
+                   Dim dir As String = Ui.NewFolder()
                    w.txtChmCaption.Text = "Guide"
                    w.txtProjectPath.Text = dir
                    w.txtFilter.Text = ".html"

@@ -44,6 +44,13 @@ Public Module Ui
         t.Start()
     End Sub
 
+    ''' <summary>A new empty folder in the tests' home.</summary>
+    Public Function NewFolder() As String
+        Dim d As String = Path.Combine(Home, "f" & Guid.NewGuid.ToString("N").Substring(0, 8))
+        Directory.CreateDirectory(d)
+        Return d
+    End Function
+
     ''' <summary>Runs the action on the window thread and waits for it, passing on its failure.</summary>
     Public Sub Run(ByVal action As Action)
         Dim failure As Exception = Nothing

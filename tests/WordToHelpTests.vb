@@ -5,12 +5,6 @@ Imports EventType = DirectoryRecursionEngine.DirectoryEngine.EventType
 ''' <summary>Word to Help: a document becomes help in the format and style chosen.</summary>
 Public Class WordToHelpTests
 
-    Friend Shared Function NewFolder() As String
-        Dim d As String = Path.Combine(Ui.Home, "w" & Guid.NewGuid.ToString("N").Substring(0, 8))
-        Directory.CreateDirectory(d)
-        Return d
-    End Function
-
     ''' <summary>An RTF document whose paragraphs are headings (level, text) each followed by a line of text.</summary>
     Friend Shared Function Rtf(ByVal folder As String, ByVal ParamArray headings As Object()) As String
         Dim body As String = ""
@@ -47,7 +41,7 @@ Public Class WordToHelpTests
 
     <Fact>
     Public Sub TheWordTabBuildsACompiledChmWhoseTocHoldsTheHeadings()
-        Dim folder As String = NewFolder()
+        Dim folder As String = Ui.NewFolder()
         Dim doc As String = Rtf(folder, 1, "Alpha", 2, "Beta", 1, "Gamma")
         Dim output As String = Path.Combine(folder, "manual")
         Ui.Run(Sub()
@@ -69,7 +63,7 @@ Public Class WordToHelpTests
 
     <Fact>
     Public Sub TheDocumentIsSplitDownToTheHeadingLevelGiven()
-        Dim folder As String = NewFolder()
+        Dim folder As String = Ui.NewFolder()
         Dim source As String = Page(folder, "levels.htm", 1, "One", 2, "Two", 3, "Three", 1, "Four")
         Dim project As String = ProjectFileTests.NewProject("levels.1ch")
         Ui.Run(Sub() Call New Engine(source, "", project).Run("Word to Help", Path.Combine(folder, "out"), depth:="2", format:=3))
@@ -79,7 +73,7 @@ Public Class WordToHelpTests
 
     <Fact>
     Public Sub EachFormatWritesItsFiles()
-        Dim folder As String = NewFolder()
+        Dim folder As String = Ui.NewFolder()
         Dim source As String = Page(folder, "formats.htm", 1, "One", 2, "Two")
         Dim project As String = ProjectFileTests.NewProject("formats.1ch")
         Dim out = Function(format As Integer) Path.Combine(folder, "f" & format)
@@ -107,7 +101,7 @@ Public Class WordToHelpTests
 
     <Fact>
     Public Sub TheCssChoiceStylesThePages()
-        Dim folder As String = NewFolder()
+        Dim folder As String = Ui.NewFolder()
         Dim source As String = Page(folder, "styled.htm", 1, "One", 1, "Two")
         Dim own As String = Path.Combine(folder, "own.css")
         IO.File.WriteAllText(own, "body { color: green }")
@@ -129,7 +123,7 @@ Public Class WordToHelpTests
 
     <Fact>
     Public Sub OnlyTheDemoVersionMarksItsPages()
-        Dim folder As String = NewFolder()
+        Dim folder As String = Ui.NewFolder()
         Dim source As String = Page(folder, "demo.htm", 1, "One")
         Dim project As String = ProjectFileTests.NewProject("demo.1ch")
         Ui.Run(Sub()
@@ -142,7 +136,7 @@ Public Class WordToHelpTests
 
     <Fact>
     Public Sub AMissingWordFileEndsInAnErrorEvent()
-        Dim folder As String = NewFolder()
+        Dim folder As String = Ui.NewFolder()
         Dim project As String = ProjectFileTests.NewProject("missing.1ch")
         Dim run As Engine = Nothing
         Ui.Run(Sub() run = New Engine(Path.Combine(folder, "gone.docx"), "", project).Run("Word to Help", Path.Combine(folder, "out")))
