@@ -3,8 +3,15 @@ Namespace EvlevikRetail.Common.Shell
 
     Public Module Utils
 
-        ''' <summary>Opens a file, folder or address with the program the system has for it.</summary>
+        ''' <summary>
+        ''' Opens a file, folder or address with the program the system has for it: on Linux the
+        ''' desktop's opener, xdg-open, since Mono's shell call does not hand them on.
+        ''' </summary>
         Public Sub ExecuteFile(ByVal fileName As String, ByVal style As Integer)
+            If IsUnix() Then
+                Process.Start(New ProcessStartInfo("xdg-open", """" & Native(fileName) & """") With {.UseShellExecute = False})
+                Return
+            End If
             Process.Start(New ProcessStartInfo(Native(fileName)) With {.UseShellExecute = True, .WindowStyle = CType(style, ProcessWindowStyle)})
         End Sub
 

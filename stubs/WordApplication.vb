@@ -1,6 +1,6 @@
 ' Stand-in for Microsoft Word, found by CreateObject("Word.Application"): only the members the
 ' program calls. It opens and saves documents through LibreOffice (soffice --headless --convert-to,
-' Debian package libreoffice-writer-nogui).
+' Debian package libreoffice-writer).
 Imports System.Runtime.InteropServices
 
 <ComVisible(True), ProgId("Word.Application")>

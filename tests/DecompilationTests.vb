@@ -36,7 +36,8 @@ Public Class DecompilationTests
     Public Sub TheCollectionTabJoinsTheChmsUnderAMasterWhoseTocMergesEach()
         Dim folder As String = Ui.NewFolder()
         Help(folder, "first", 0, 1, "One")
-        Help(folder, "second", 0, 1, "Two")
+        ' A renamed CHM, its extension in capitals: its TOC file keeps the name it was compiled with.
+        IO.File.Move(Help(folder, "second", 0, 1, "Two"), Path.Combine(folder, "OLD.CHM"))
         Ui.Run(Sub()
                    Dim w = Ui.Window
                    w.mnuClearForms.PerformClick()
@@ -48,8 +49,8 @@ Public Class DecompilationTests
                End Sub)
         Dim toc As String = IO.File.ReadAllText(Path.Combine(folder, "Master.hhc"))
         Assert.Contains("value=""first.chm::/first.hhc""", toc)
-        Assert.Contains("value=""second.chm::/second.hhc""", toc)
-        Assert.Contains("[MERGE FILES]" & vbCrLf & "first.chm" & vbCrLf & "second.chm", IO.File.ReadAllText(Path.Combine(folder, "Master.hhp")))
+        Assert.Contains("value=""OLD.CHM::/second.hhc""", toc)
+        Assert.Contains("[MERGE FILES]" & vbCrLf & "first.chm" & vbCrLf & "OLD.CHM", IO.File.ReadAllText(Path.Combine(folder, "Master.hhp")))
         Assert.Contains("/Master.htm", WordToHelpTests.ChmFiles(Path.Combine(folder, "Master.chm")))
     End Sub
 

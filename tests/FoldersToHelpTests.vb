@@ -31,16 +31,22 @@ Public Class FoldersToHelpTests
             .Select(Function(m) If(m.Groups(1).Success, m.Groups(1).Value, m.Groups(2).Value)).ToArray
     End Function
 
+    ''' <summary>The window, cleared, on the Folders to Help tab to build a CHM of the tree.</summary>
+    Private Shared Function FoldersTab(ByVal root As String) As OneClickHelp
+        Dim w = Ui.Window
+        w.mnuClearForms.PerformClick()
+        w.tcProgramms.SelectedIndex = 2
+        w.txtProjectPath.Text = root
+        w.txtChmCaption.Text = "Tree"
+        w.cmbHelpFormat.SelectedIndex = 0
+        Return w
+    End Function
+
     <Fact>
     Public Sub TheFoldersTabBuildsAChmWhoseTocFollowsTheFolders()
         Dim root As String = Tree()
         Ui.Run(Sub()
-                   Dim w = Ui.Window
-                   w.mnuClearForms.PerformClick()
-                   w.tcProgramms.SelectedIndex = 2
-                   w.txtProjectPath.Text = root
-                   w.txtChmCaption.Text = "Tree"
-                   w.cmbHelpFormat.SelectedIndex = 0
+                   Dim w = FoldersTab(root)
                    w.btnRunDir.PerformClick()
                    Assert.EndsWith("5", w.sbFiles.Text)
                    Assert.EndsWith("3", w.sbFolders.Text)
@@ -87,6 +93,32 @@ Public Class FoldersToHelpTests
         Assert.Equal(1, run.Events.Where(Function(e) e.Item1 = EventType.Files).Count)
         Assert.Null(run.Message(EventType.End))
         Assert.False(IO.File.Exists(Path.Combine(root, "_help", "index.htm")))
+    End Sub
+
+    <Fact>
+    Public Sub AfterAStopTheNextMistakeShowsOneMessage()
+        Dim root As String = Tree()
+        Ui.Run(Sub()
+                   Dim w = FoldersTab(root)
+                   AddHandler DirectoryRecursionEngine.DirectoryEngine.RecursionProcessed1, Sub(message, files, folders, type) If type = EventType.Files Then w.btnStopThread.PerformClick()
+                   w.btnRunDir.PerformClick()
+                   Assert.Equal("The build was stopped.", w.sbMessages.Text)
+                   w.txtFolderName.Text = Path.Combine(root, "missing.txt")
+                   w.btnRunDir.PerformClick()
+                   Ui.Pump(700)
+                   Assert.Equal(1, Ui.Unexpected.Count)
+                   Assert.Contains("missing.txt", Ui.Unexpected(0))
+                   Ui.Unexpected.Clear()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheHtmlStartPageKeepsTheTreesOwnIndexPage()
+        Dim root As String = Tree()
+        IO.File.WriteAllText(Path.Combine(root, "index.htm"), "<html><head><title>Own start</title></head><body><p>mine</p></body></html>")
+        Build(root)
+        Assert.Contains("<p>mine</p>", IO.File.ReadAllText(Path.Combine(root, "_help", "index.htm")))
+        Assert.Contains("<a href=""index.htm"">Own start</a>", IO.File.ReadAllText(Path.Combine(root, "_help", "_index.htm")))
     End Sub
 
 End Class

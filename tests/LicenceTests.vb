@@ -43,6 +43,16 @@ Public Class LicenceTests
     End Sub
 
     <Fact>
+    Public Sub APermanentRequestShowsTheServicesRefusal()
+        Dim shown As String = Nothing
+        Ui.Run(Sub() InLicenceRequest(Ui.Window, Sub(f)
+                                                     Ui.Descendants(f).OfType(Of TabControl).Single(Function(t) t.Name = "tcLicensePeriod").SelectedIndex = 1
+                                                     Ui.WithDialog(Sub(m) shown = Ui.MessageText(m), Sub() Ui.Descendants(f).OfType(Of Button).Single(Function(b) b.Name = "btnEnter").PerformClick())
+                                                 End Sub))
+        Assert.StartsWith("error", shown)
+    End Sub
+
+    <Fact>
     Public Sub ARequestWithoutNamesAsksForThem()
         Dim shown As String = Nothing
         Ui.Run(Sub() InLicenceRequest(Ui.Window, Sub(f) shown = Request(f, "", "", "")))

@@ -17,6 +17,13 @@ Public Module Ui
     Sub New()
         Directory.CreateDirectory(Home)
         Environment.SetEnvironmentVariable("USERPROFILE", Home)
+        ' The Windows user variables that the permanent licence request reads, as the start script sets them.
+        If Environment.GetEnvironmentVariable("USERNAME") = "" Then Environment.SetEnvironmentVariable("USERNAME", Environment.UserName)
+        If Environment.GetEnvironmentVariable("COMPUTERNAME") = "" Then Environment.SetEnvironmentVariable("COMPUTERNAME", Environment.MachineName)
+        ' The program's base folder ends with a separator, the test host's does not; the samples
+        ' are copied into the tests' home, not beside what an earlier run left.
+        WordHtmlHelp.Common.ApplicationPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/"
+        WordHtmlHelp.Common.PublicDocumentsPath = Path.Combine(Home, "1ch")
         ' The help compilers are called by name, as on Windows: their stand-ins are on the PATH.
         Dim root As String = AppDomain.CurrentDomain.BaseDirectory
         Do Until Directory.Exists(Path.Combine(root, "stubs", "tools"))

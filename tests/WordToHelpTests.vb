@@ -122,6 +122,24 @@ Public Class WordToHelpTests
     End Sub
 
     <Fact>
+    Public Sub ANewProjectWithNavigationCssGetsTheLinks()
+        Dim folder As String = Ui.NewFolder()
+        Dim source As String = Page(folder, "fresh.htm", 1, "One", 1, "Two")
+        Ui.Run(Sub()
+                   Dim w = Ui.Window
+                   w.mnuClearForms.PerformClick()
+                   w.tcProgramms.SelectedIndex = 0
+                   w.txtFileFolder.Text = source
+                   w.txtProjectPath.Text = Path.Combine(folder, "out")
+                   w.cmbHelpFormat.SelectedIndex = 3
+                   w.cmbCssFile.SelectedIndex = 2
+                   w.btnRun.PerformClick()
+                   Assert.Equal(Path.Combine(folder, "default.1ch"), w.ProjectFile.Replace("\", "/"))
+               End Sub)
+        Assert.Contains("<a class=""next"" href=""fresh_002.htm"">Next</a>", IO.File.ReadAllText(Path.Combine(folder, "out", "fresh_001.htm")))
+    End Sub
+
+    <Fact>
     Public Sub OnlyTheDemoVersionMarksItsPages()
         Dim folder As String = Ui.NewFolder()
         Dim source As String = Page(folder, "demo.htm", 1, "One")

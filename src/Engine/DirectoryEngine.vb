@@ -117,6 +117,8 @@ Namespace Global.DirectoryRecursionEngine
                 If openHelp AndAlso File.Exists(result) Then Utils.ExecuteFile(result, WordHtmlHelp.Constants.WindowStyle.Normal)
             Catch ex As StoppedException
                 Raise("The build was stopped.", EventType.SysMSG)
+                ' The window drops the stopped engine without Dispose: it lets the handlers go itself.
+                Dispose()
             Catch ex As Exception
                 Raise(ex.Message, EventType.Error)
             End Try

@@ -190,8 +190,15 @@ Namespace Global.DirectoryRecursionEngine
                 If(e.Children.Count = 0, "/>", ">" & HxTNodes(e.Children) & "</HelpTOCNode>") & vbCrLf))
         End Function
 
-        ''' <summary>Writes the start page that holds the TOC as links (HTML and ASPX help).</summary>
+        ''' <summary>
+        ''' Writes the start page that holds the TOC as links (HTML and ASPX help), under another
+        ''' name ("_" before it) where a page of the help has its name.
+        ''' </summary>
         Private Shared Function WriteHtml(ByVal folder As String, ByVal start As String, ByVal title As String, ByVal toc As List(Of TocEntry), ByVal extension As String) As String
+            Dim pages As List(Of String) = TocEntry.Flatten(toc).Select(Function(e) If(extension Is Nothing, e.Page, Path.ChangeExtension(e.Page, extension))).ToList
+            Do While pages.Contains(start, StringComparer.OrdinalIgnoreCase)
+                start = "_" & start
+            Loop
             Dim target As String = Path.Combine(folder, start)
             File.WriteAllText(target, "<html><head><meta http-equiv=""Content-Type"" content=""text/html; charset=utf-8""><title>" & Attr(title) & "</title></head>" & vbCrLf &
                 "<body><h1>" & Attr(title) & "</h1>" & vbCrLf & Links(toc, extension) & "</body></html>" & vbCrLf, New UTF8Encoding(False))

@@ -89,8 +89,11 @@ Namespace Global.DirectoryRecursionEngine
             If Not Directory.Exists(_source) Then Throw New DirectoryNotFoundException("The folder does not exist: " & _source)
             Dim name As String = EvlevikRetail.Common.Helper.Strings.RusToLat(If(caption = "", "Collection", caption), True)
             Dim title As String = If(caption = "", name, caption)
-            Dim chms As List(Of String) = Directory.GetFiles(_source, "*.chm").Select(Function(f) Path.GetFileName(f)).Where(Function(f) Not f.Equals(name & ".chm", StringComparison.OrdinalIgnoreCase)).OrderBy(Function(f) f).ToList
-            Dim hxss As List(Of String) = Directory.GetFiles(_source, "*.hxs").Concat(Directory.GetFiles(_source, "*.HxS")).Select(Function(f) Path.GetFileName(f)).Distinct.Where(Function(f) Not f.Equals(name & ".HxS", StringComparison.OrdinalIgnoreCase)).OrderBy(Function(f) f).ToList
+            ' The folder's help files, whatever the case of their extension, as on Windows.
+            Dim files = Function(extension As String) Directory.GetFiles(_source).Select(Function(f) Path.GetFileName(f)).Where(Function(f) Path.GetExtension(f).Equals(extension, StringComparison.OrdinalIgnoreCase) AndAlso
+                Not f.Equals(name & extension, StringComparison.OrdinalIgnoreCase)).OrderBy(Function(f) f).ToList
+            Dim chms As List(Of String) = files(".chm")
+            Dim hxss As List(Of String) = files(".HxS")
             If chms.Count = 0 AndAlso hxss.Count = 0 Then Throw New FileNotFoundException("There is no .chm or .hxs file in " & _source)
             Raise("Joining " & (chms.Count + hxss.Count) & " help files", EventType.Caption)
             For Each f As String In chms.Concat(hxss)
@@ -111,7 +114,7 @@ Namespace Global.DirectoryRecursionEngine
                     "<ul>" & String.Concat(chms.Select(Function(f) "<li>" & Attr(Path.GetFileNameWithoutExtension(f)) & "</li>")) & "</ul></body></html>" & vbCrLf, New UTF8Encoding(False))
                 Dim toc As String = "<!DOCTYPE HTML PUBLIC ""-//IETF//DTD HTML//EN"">" & vbCrLf & "<HTML><HEAD></HEAD><BODY>" & vbCrLf & "<UL>" & vbCrLf &
                     "<LI> <OBJECT type=""text/sitemap""><param name=""Name"" value=""" & Attr(title) & """><param name=""Local"" value=""" & page & """></OBJECT>" & vbCrLf &
-                    String.Concat(chms.Select(Function(f) "<OBJECT type=""text/sitemap""><param name=""Merge"" value=""" & f & "::/" & Path.GetFileNameWithoutExtension(f) & ".hhc""></OBJECT>" & vbCrLf)) &
+                    String.Concat(chms.Select(Function(f) "<OBJECT type=""text/sitemap""><param name=""Merge"" value=""" & f & "::/" & TocFile(Path.Combine(_source, f)) & """></OBJECT>" & vbCrLf)) &
                     "</UL>" & vbCrLf & "</BODY></HTML>" & vbCrLf
                 File.WriteAllText(Path.Combine(_source, name & ".hhc"), toc)
                 File.WriteAllText(Path.Combine(_source, name & ".hhp"), "[OPTIONS]" & vbCrLf & "Compatibility=1.1 or later" & vbCrLf & "Compiled file=" & name & ".chm" & vbCrLf &
@@ -120,6 +123,18 @@ Namespace Global.DirectoryRecursionEngine
                 result = Compile(_source, name & ".hhp", name & ".chm")
             End If
             Return result
+        End Function
+
+        ''' <summary>The name of a CHM's own TOC file, found among the files it holds.</summary>
+        Private Shared Function TocFile(ByVal chm As String) As String
+            Dim work As String = Path.Combine(Path.GetTempPath, "oneclickhelp-" & Guid.NewGuid.ToString("N"))
+            Try
+                RunTool("hh", "-decompile """ & work & """ """ & Path.GetFullPath(chm) & """", Path.GetTempPath)
+                Dim hhc As String = If(Directory.Exists(work), Directory.GetFiles(work, "*.hhc").FirstOrDefault, Nothing)
+                Return If(hhc Is Nothing, Path.GetFileNameWithoutExtension(chm) & ".hhc", Path.GetFileName(hhc))
+            Finally
+                If Directory.Exists(work) Then Directory.Delete(work, True)
+            End Try
         End Function
 
         ''' <summary>
