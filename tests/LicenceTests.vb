@@ -17,8 +17,13 @@ Public Class LicenceTests
         boxes("txtFirstName").Text = first
         boxes("txtLastName").Text = last
         boxes("txtCompany").Text = company
+        Return Click(f, "btnReqLicense")
+    End Function
+
+    ''' <summary>Clicks the dialog's button and gives back the text of the message box it shows.</summary>
+    Private Shared Function Click(ByVal f As Form, ByVal button As String) As String
         Dim shown As String = Nothing
-        Ui.WithDialog(Sub(m) shown = Ui.MessageText(m), Sub() Ui.Descendants(f).OfType(Of Button).Single(Function(b) b.Name = "btnReqLicense").PerformClick())
+        Ui.WithDialog(Sub(m) shown = Ui.MessageText(m), Sub() Ui.Descendants(f).OfType(Of Button).Single(Function(b) b.Name = button).PerformClick())
         Return shown
     End Function
 
@@ -47,7 +52,7 @@ Public Class LicenceTests
         Dim shown As String = Nothing
         Ui.Run(Sub() InLicenceRequest(Ui.Window, Sub(f)
                                                      Ui.Descendants(f).OfType(Of TabControl).Single(Function(t) t.Name = "tcLicensePeriod").SelectedIndex = 1
-                                                     Ui.WithDialog(Sub(m) shown = Ui.MessageText(m), Sub() Ui.Descendants(f).OfType(Of Button).Single(Function(b) b.Name = "btnEnter").PerformClick())
+                                                     shown = Click(f, "btnEnter")
                                                  End Sub))
         Assert.StartsWith("error", shown)
     End Sub
