@@ -170,7 +170,8 @@ Public Module Common
         ' Null or empty input gives Nothing, not an empty array.
         If strings Is Nothing OrElse strings = "" Then Return Nothing
         Try
-            strings = strings.Replace("Public", "").Replace(" As String ", "")
+            ' Only the declaration at the start of a line is removed, so a value may hold the same words.
+            strings = System.Text.RegularExpressions.Regex.Replace(strings, "(?m)^\s*Public (\S+) As String ", "$1")
             ' Splits on CR only. The LF left at the start of the next line is removed by Trim
             ' below.
             Dim strTemp As String() = strings.Replace("= """, "=").Split(Microsoft.VisualBasic.Chr(13))

@@ -218,7 +218,7 @@ Partial Public Class OneClickHelp
         Catch ex As Exception
             ShowError("Error in mnuLoadConfigFile_Click )" & vbCrLf & _
             "Error details :" & vbCrLf & vbCrLf & _
-            ErrorDetails(ex), MessageType.Information, True, False, True)
+            ErrorDetails(ex), MessageType.Error, True, False, True)
 
         End Try
 
@@ -272,14 +272,14 @@ Partial Public Class OneClickHelp
             SaveFile.FileName = txtChmCaption.Text
 
             If SaveFile.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ' File.Delete does not fail when the file is missing, so the chosen target always
-                ' starts empty.
-                File.Delete(SaveFile.FileName)
                 MyFile = SaveFile.FileName
 
-                ' Only a name with no earlier ".1ch" and ending in ".1ch" is kept as is;
-                ' "help.txt" becomes "help.txt.1ch".
-                If MyFile.IndexOf(".1ch") <> MyFile.Length - 4 Then MyFile += ".1ch"
+                ' Only a name ending in ".1ch", in any case, is kept as is; "help.txt" becomes
+                ' "help.txt.1ch".
+                If IO.Path.GetExtension(MyFile).ToLower <> ".1ch" Then MyFile += ".1ch"
+                ' File.Delete does not fail when the file is missing, so the target always starts
+                ' empty, unless it is the current project, which is saved over.
+                If MyFile <> ProjectFile Then File.Delete(MyFile)
 
                 ' An existing project is copied to the new name first; the save further down then
                 ' writes the current form values over that copy.
@@ -388,6 +388,7 @@ Partial Public Class OneClickHelp
             "License:" & vbCrLf & licInfo & vbCrLf & _
             "To get the detailed information about of the license press F1 in main form and see section License Reception"
             f.ShowDialog(CType(Me, Windows.Forms.IWin32Window))
+            f.Dispose()
 
         Catch ex As Exception
             ShowError("Error in mnuAbout_Click)" & vbCrLf & _

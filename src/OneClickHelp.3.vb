@@ -31,7 +31,7 @@ Partial Public Class OneClickHelp
 
 	Private Sub LoadParametersFromUserConfig(ByVal project As String)
 		'(Загрузить параметры из конфигурационного файла (обычно параметры пользователя))
-		If project Is Nothing OrElse Not System.IO.File.Exists(project) OrElse System.IO.Path.GetExtension(project).ToLower <> ".1ch" Then Exit Sub
+		If project Is Nothing OrElse Not System.IO.File.Exists(project) OrElse Array.IndexOf({".1ch", ".xml", ".config"}, System.IO.Path.GetExtension(project).ToLower) < 0 Then Exit Sub
 		Logger.Wrapper.ProjectFile = project
 		Dim p = New frmPropertyGrid(project)
 		PropertyGrid = p.Project
@@ -178,8 +178,7 @@ Partial Public Class OneClickHelp
 	Private Sub btnSelectNavigationImages_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSelectNavigationImages1.Click
 		Dim FolderDlg = New FolderBrowserDialog
 		Try
-			FolderDlg.ShowDialog()
-			txtNavigationImages.Text = FolderDlg.SelectedPath
+			If FolderDlg.ShowDialog() = DialogResult.OK Then txtNavigationImages.Text = FolderDlg.SelectedPath
 		Catch ex As Exception
 			ShowError(hTer("btnSelectNavigationImages_Click_1") & vbCrLf + "Error in btnSelectNavigationImages_Click)" + vbCrLf + "Error details :" + vbCrLf + vbCrLf + ErrorDetails(ex), MessageType.Error, True, False, True)
 		Finally

@@ -207,11 +207,11 @@ Partial Public Class OneClickHelp
                     tpCollection.Controls.Add(lblOpenHelp)
                     SetControlPosition(lblOpenHelp, 2)
                     lblOpenHelp.Anchor = (AnchorStyles.Bottom)
-                    lblOpenHelp.Anchor = (AnchorStyles.Left)
+                    lblOpenHelp.Anchor = lblOpenHelp.Anchor Or AnchorStyles.Left
                     tpCollection.Controls.Add(chkOpenHelp)
                     SetControlPosition(chkOpenHelp, 8)
                     chkOpenHelp.Anchor = (AnchorStyles.Bottom)
-                    chkOpenHelp.Anchor = (AnchorStyles.Left)
+                    chkOpenHelp.Anchor = chkOpenHelp.Anchor Or AnchorStyles.Left
             End Select
 
             ' This runs after every tab switch, whichever tab was picked.
@@ -256,8 +256,7 @@ Partial Public Class OneClickHelp
     Private Sub btnOpenFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenFolder.Click
         Dim myFileFolder As FolderBrowserDialog = New FolderBrowserDialog
         Try
-            myFileFolder.ShowDialog()
-            txtProjectPath.Text = myFileFolder.SelectedPath
+            If myFileFolder.ShowDialog() = DialogResult.OK Then txtProjectPath.Text = myFileFolder.SelectedPath
         Catch ex As Exception
             Throw New Exception("Error in btnOpenFolder_Click." & vbCrLf & "Error details :" & vbCrLf & vbCrLf & FixIt.ErrorDetails(ex))
         Finally
@@ -273,8 +272,7 @@ Partial Public Class OneClickHelp
         btnCollectionProject.Click, btnSelectProject.Click
         Dim myFileFolder As FolderBrowserDialog = New FolderBrowserDialog
         Try
-            myFileFolder.ShowDialog()
-            txtProjectPath.Text = myFileFolder.SelectedPath
+            If myFileFolder.ShowDialog() = DialogResult.OK Then txtProjectPath.Text = myFileFolder.SelectedPath
         Catch ex As Exception
             Throw New Exception(hTer("btnProjectPath_Click_1") & "Error details :" & vbCrLf & FixIt.ErrorDetails(ex))
         End Try

@@ -307,7 +307,7 @@ Partial Public Class OneClickHelp
 
     Private Sub chkHxsCompilation_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkHxsCompilation.CheckedChanged
         If ProjectFile IsNot Nothing Then
-            If File.Exists(ProjectFile) Then
+            If File.Exists(ProjectFile) AndAlso Not IsmnuClearForms_Click Then
                 Logger.SaveValueToAppConfig("HxsCompilation", chkHxsCompilation.Checked.ToString, _
                                       "DeCompilation", "String")
             End If
@@ -488,7 +488,7 @@ Partial Public Class OneClickHelp
                         Dim namefile = FileToString(filename, erorDetail, chmprojectpath)
                         ' Each copied .1ch and .cmd file has the fixed Documents path swapped for
                         ' PublicDocuments and is written back as UTF-8. Any failure ends both
-                        ' loops without a message, and the remaining files keep the old path.
+                        ' loops, the outer Catch shows it, and the remaining files keep the old path.
                         namefile = namefile.Replace("C:\Documents and Settings\All Users\Documents", PublicDocuments)
                         WriteFile(fic.FullName, namefile, System.Text.Encoding.UTF8)
                     Next
@@ -502,7 +502,7 @@ Partial Public Class OneClickHelp
                         WriteFile(fic.FullName, namefile, System.Text.Encoding.UTF8)
                     Next
                 Catch ex As Exception
-
+                    Throw
                 End Try
             End If
         Catch ex As Exception
@@ -538,11 +538,11 @@ Partial Public Class OneClickHelp
         _newVersion = New CheckNewVersion()
         _newVersion.Product = AssInfo.Product
         _newVersion.Version = AssInfo.Version
-        _newVersion.ThreadRun()
         ' ThreadVersionEvent is declared on CheckNewVersion itself rather than on the _newVersion
-        ' instance.
+        ' instance. The handler is added before the thread starts, so a quick answer is not lost.
         AddHandler CheckNewVersion.ThreadVersionEvent, _
             AddressOf Me.ThreadEvenNewVersionOccur
+        _newVersion.ThreadRun()
     End Sub
 
     Private Sub ThreadEvenNewVersionOccur(ByVal message As Integer)

@@ -124,8 +124,8 @@ Partial Public Class OneclickHelp
             ' The starting form and text box widths are recorded alongside the positions.
             formWidth = Me.Width
             textBoxWidth = TextBoxDragDropControl3.Width
-            ' Any failure while opening the project or loading settings is swallowed, so a bad
-            ' argument or settings file does not stop startup.
+            ' Any failure while opening the project or loading settings is shown and startup goes
+            ' on, so a bad argument or settings file does not stop it.
             Try
                 If Not commandArgs Is Nothing AndAlso commandArgs.Length >= 2 Then
                     If File.Exists(commandArgs(1).Trim(""""c)) Then
@@ -139,6 +139,7 @@ Partial Public Class OneclickHelp
                 End If
                 ProcessSettings(OneclickHelp.SettingsAction.Load, ConfigFile)
             Catch ex As Exception
+                Wrapper.ShowError(FixIt.ErrorDetails(ex), Constants.MessageType.Errors, True, False)
             End Try
             If methodName = "" Then
                 Wrapper.SaveValueToAppConfig("", "", "", "", String.Empty)
@@ -179,6 +180,8 @@ Partial Public Class OneclickHelp
             End If
         Catch ex As Exception
             Wrapper.ShowError("" & FixIt.ErrorDetails(ex), Constants.MessageType.Failure, True, False)
+        Finally
+            dialog.Dispose()
         End Try
     End Sub
 

@@ -40,9 +40,9 @@ Partial Public Class OneclickHelp
 
             If dlgSaveFile.ShowDialog() = DialogResult.OK Then
                 Dim theNewFileName As String = dlgSaveFile.FileName
-                ' The extension is added unless ".hhp" ends the name. For example, "manual"
-                ' becomes "manual.hhp".
-                If theNewFileName.IndexOf(".hhp") <> (theNewFileName.Length - 4) Then
+                ' The extension is added unless ".hhp", in any case, ends the name. For example,
+                ' "manual" becomes "manual.hhp".
+                If IO.Path.GetExtension(theNewFileName).ToLower <> ".hhp" Then
                     theNewFileName = theNewFileName & ".hhp"
                 End If
 

@@ -112,7 +112,8 @@ Partial Public Class OneclickHelp
 
     ''' <summary>
     ''' The error log, recent list and settings are all written before End. End stops the process at
-    ''' once, without the normal form closing events, and any failure in this handler is swallowed.
+    ''' once, without the normal form closing events; a failure in this handler is shown, and the
+    ''' application keeps running.
     ''' </summary>
     Private Sub StatusBarPanelSaveToXML_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
@@ -133,6 +134,7 @@ Partial Public Class OneclickHelp
             End
 
         Catch ex As Exception
+            Logger.Wrapper.ShowError(ErrorDetails(ex), Constants.MessageType.Errors, True, False)
         End Try
     End Sub
 
@@ -512,8 +514,7 @@ Partial Public Class OneclickHelp
         Dim FolderBrowserDialog1 As New FolderBrowserDialog
         Try
 
-            FolderBrowserDialog1.ShowDialog()
-            txtDisplayFilePath.Text = FolderBrowserDialog1.SelectedPath
+            If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then txtDisplayFilePath.Text = FolderBrowserDialog1.SelectedPath
 
             ' Exit Sub inside the Try still runs the Finally block.
             Exit Sub
@@ -535,8 +536,7 @@ Partial Public Class OneclickHelp
 
         Try
 
-            FolderBrowserDialog1.ShowDialog()
-            txtDisplayFilePath.Text = FolderBrowserDialog1.SelectedPath
+            If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then txtDisplayFilePath.Text = FolderBrowserDialog1.SelectedPath
 
         Catch ex As Exception
             ' As in the master browse, errors go back to the caller.

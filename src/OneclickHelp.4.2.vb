@@ -173,6 +173,9 @@ Partial Public Class OneclickHelp
             End If
             btnCancelWork.Enabled = False
         Catch ex As Exception
+            ' The engine is released here too; the field stays set, so the Finally block still
+            ' skips HideButtonWork.
+            If Not RecursionEngine Is Nothing Then RecursionEngine.Dispose()
             Try
                 ' Saving is attempted on failure. Any error from it is swallowed, so the original
                 ' exception is still reported below.
@@ -180,7 +183,7 @@ Partial Public Class OneclickHelp
                 btnCancelWork.Enabled = False
             Catch
             End Try
-            ShowError("Error36" & ErrorDetails(ex), MessageType.Failure, True, False)
+            ShowError(LanguageTable("Error36") & ErrorDetails(ex), MessageType.Failure, True, False)
         Finally
             prgBar.Visible = False
             BtnWork.Enabled = True

@@ -76,7 +76,7 @@ Partial Public Class OneclickHelp
             ' step throws.
             _saveConfigFile = True
             InputFileComboBox.Text = String.Empty
-            ProjectNameTextBox.Text = "old"
+            ProjectNameTextBox.Text = String.Empty
             OutputFolderTextBox.Text = String.Empty
             ProjectTitleTextBox.Text = String.Empty
             HtmlFileNameToUseFirstComboBox.Text = String.Empty
@@ -185,9 +185,9 @@ Partial Public Class OneclickHelp
         Dim imageEditingProgramname As String = keyImageEditingProgram
         Dim directoryInfo As String = String.Empty
 
-        ' Nothing starts when the built path does not exist; the same path is built again for the
-        ' call.
-        If System.IO.Directory.Exists(FilesAndDir.GetEnvironmentInfo(imageEditingProgramname, directoryInfo) & (Constants.ENDOFIMPORTPROJECT & Constants.EXECUTABLE)) Then
+        ' Nothing starts when the built program file does not exist; the same path is built again
+        ' for the call.
+        If System.IO.File.Exists(FilesAndDir.GetEnvironmentInfo(imageEditingProgramname, directoryInfo) & (Constants.ENDOFIMPORTPROJECT & Constants.EXECUTABLE)) Then
             Dim editorProgramname As String = keyImageEditingProgram
             Dim editorDirectoryInfo As String = String.Empty
             Call Utils.ExecuteFile(FilesAndDir.GetEnvironmentInfo(editorProgramname, editorDirectoryInfo) & (Constants.ENDOFIMPORTPROJECT & Constants.EXECUTABLE), Constants.WindowStyle.Normal)
@@ -300,7 +300,8 @@ Partial Public Class OneclickHelp
         ' no project file exists on disk.
         If ProjectFile IsNot Nothing AndAlso System.IO.File.Exists(ProjectFile) Then
             Logger.Wrapper.appConfigFile = ProjectFile
-            Logger.Wrapper.SaveValueToAppConfig("makeHtmlHelp", CStr(MakeHtmlHelpCheckBox.Checked), "output", "appSettings", String.Empty)
+            ' Not saved while the form is loading or resetting.
+            If Not _initializeCombo AndAlso Not _saveConfigFile Then Logger.Wrapper.SaveValueToAppConfig("makeHtmlHelp", CStr(MakeHtmlHelpCheckBox.Checked), "output", "appSettings", String.Empty)
             Logger.Wrapper.appConfigFile = previousConfigFile
         End If
     End Sub
@@ -325,9 +326,8 @@ Partial Public Class OneclickHelp
         Dim previousConfigFile As String = Logger.Wrapper.appConfigFile
         If ProjectFile IsNot Nothing AndAlso System.IO.File.Exists(ProjectFile) Then
             Logger.Wrapper.appConfigFile = ProjectFile
-            ' Only the load flag is checked here, so this choice can still be saved during a
-            ' reset.
-            If Not _initializeCombo Then
+            ' Not saved while the form is loading or resetting.
+            If Not _initializeCombo AndAlso Not _saveConfigFile Then
                 Logger.Wrapper.SaveValueToAppConfig("imageHandling", CStr(ImageHandlingCheckBox.SelectedItem), "project", "appSettings", String.Empty)
             End If
             Logger.Wrapper.appConfigFile = previousConfigFile
@@ -357,6 +357,7 @@ Partial Public Class OneclickHelp
                 Logger.Wrapper.appConfigFile = previousConfigFile
             End If
         Catch ex As Exception
+            Logger.Wrapper.appConfigFile = previousConfigFile
             Dim functionName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
             Logger.Wrapper.ShowError(_localizedMessages("ErrorInFunction") & functionName & vbCrLf & (_localizedMessages("SettingFormData") + " " + _localizedMessages("InFunction")) & Logger.FixIt.ErrorDetails(ex), Constants.MessageType.Errors, True, False)
         End Try

@@ -57,6 +57,21 @@ Public Class FoldersToHelpTests
     End Sub
 
     <Fact>
+    Public Sub CancellingAFolderPickerKeepsThePathThatWasThere()
+        Dim cancel As Action(Of Form) = Sub(f) Ui.Descendants(f).OfType(Of Button).First(Function(b) b.Text = "Cancel").PerformClick()
+        Ui.Run(Sub()
+                   Dim w = FoldersTab("/docs/out")
+                   w.txtNavigationImages.Text = "/docs/img"
+                   Ui.WithDialog(cancel, Sub() w.btnSelectNavigationImages1.PerformClick())
+                   Ui.WithDialog(cancel, Sub() w.btnOpenFolder.PerformClick())
+                   w.tcProgramms.SelectedIndex = 0
+                   Ui.WithDialog(cancel, Sub() w.btnProjectPath.PerformClick())
+                   Assert.Equal("/docs/img", w.txtNavigationImages.Text)
+                   Assert.Equal("/docs/out", w.txtProjectPath.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub TheFilterAndTheDepthChooseTheFilesTaken()
         Dim root As String = Tree()
         Build(root, filter:="*.txt, a.htm", depth:="1")

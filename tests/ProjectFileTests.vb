@@ -123,7 +123,7 @@ Public Class ProjectFileTests
 
     <Fact>
     Public Sub ClearEmptiesTheFormAndLeavesTheProjectFile()
-        Dim file As String = NewProject("kept.1ch", "ChmCaption", "Kept", "FileFolder", "/docs/kept.rtf")
+        Dim file As String = NewProject("kept.1ch", "ChmCaption", "Kept", "FileFolder", "/docs/kept.rtf", "HxsCompilation", "True")
         Ui.Run(Sub()
                    Dim w = Ui.Window
                    Ui.Drop(w, file)
@@ -211,13 +211,17 @@ Public Class ProjectFileTests
     End Sub
 
     <Fact>
-    Public Sub AFileThatIsNoProjectIsNotLoaded()
-        Dim file As String = NewProject("notaproject.xml", "ChmCaption", "Xml")
+    Public Sub AProjectSavedAsXmlLoadsAndAFileThatIsNoProjectIsNot()
+        Dim file As String = NewProject("saved.xml", "ChmCaption", "Xml")
+        Dim notes As String = NewProject("notes.txt", "ChmCaption", "Text")
         Ui.Run(Sub()
                    Dim w = Ui.Window
                    Ui.Drop(w, file)
-                   Assert.Equal("", w.txtChmCaption.Text)
-                   Assert.Equal("", w.ProjectFile)
+                   Assert.Equal("Xml", w.txtChmCaption.Text)
+                   Assert.Equal(file, w.ProjectFile)
+                   Ui.Drop(w, notes)
+                   Assert.Equal("Xml", w.txtChmCaption.Text)
+                   Assert.Equal(file, w.ProjectFile)
                End Sub)
     End Sub
 
