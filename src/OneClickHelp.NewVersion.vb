@@ -49,29 +49,29 @@ Partial Public Class OneClickHelp
                 Dim ComputerName As String = "localCS-" & FilesAndDir.GetEnvironmentInfo("COMPUTERNAME", "").ToUpper
                 ' Declared without a type so either proxy class can be assigned, which makes every
                 ' call on it late-bound.
-                Dim mpdxWS
-                Dim enableCustomerStats As Boolean
+                Dim webService
+                Dim hasNewVersion As Boolean
                 ' Under the debugger the local service is tried first; otherwise the remote one is
                 ' used.
                 If Debugger.IsAttached = True Then
-                    mpdxWS = New localhost.Services
+                    webService = New localhost.Services
                 Else
-                    mpdxWS = New RemoteReference.Services
+                    webService = New RemoteReference.Services
                 End If
                 ' If the ping throws, the remote service replaces whichever proxy was chosen.
                 Try
-                    mpdxWS.GetPing()
+                    webService.GetPing()
                 Catch ex As Exception
-                    mpdxWS = New RemoteReference.Services
+                    webService = New RemoteReference.Services
                 End Try
                 'make proxy serverv available for us
                 System.Net.WebRequest.DefaultWebProxy.Credentials = System.Net.CredentialCache.DefaultNetworkCredentials
-                enableCustomerStats = CBool(mpdxWS.IsNewOldVersion(Product & "Version", Version))
+                hasNewVersion = CBool(webService.IsNewOldVersion(Product & "Version", Version))
 
-                Dim NewVersionExists As Object = mpdxWS.IsNewOldVersion(Product & " 2Version", "2.10.100.0")
+                Dim NewVersionExists As Object = webService.IsNewOldVersion(Product & " 2Version", "2.10.100.0")
                 ' Raises 1 when the first check is true, 0 when the second is false, and 2
                 ' otherwise.
-                If enableCustomerStats Then
+                If hasNewVersion Then
                     RaiseEvent ThreadVersionEvent(1)
 
                 ElseIf NewVersionExists = False Then
