@@ -13,13 +13,13 @@ Public Class AssemblyInfo
 
     ReadOnly Property AsmName() As String
         Get
-            Return myType.Assembly.GetName().Name.ToString()
+            Return myType.Assembly.GetName().Name
         End Get
     End Property
 
     ReadOnly Property AsmFQName() As String
         Get
-            Return myType.Assembly.GetName().FullName.ToString()
+            Return myType.Assembly.GetName().FullName
         End Get
     End Property
 
@@ -104,7 +104,6 @@ Public Module Common
 
 #Region "  Error Info"
     Public Function InitAppCofig(ByRef configFile As String) As String
-        Dim newPath As String = ""
         Try
             configFile = EvlevikRetail.Common.IO.FilesAndDir.GetEnvironmentInfo("USERPROFILE", "") & "\Documents\" & "OneClickHelp\OneClickHelp.exe.config"
             ' A missing file, or one under 1200 bytes, is overwritten from the embedded app.txt
@@ -132,7 +131,7 @@ Public Module Common
         End Try
         ' Reached only after a failure has been reported. configFile may already hold the path
         ' even though "" is returned.
-        Return newPath
+        Return ""
     End Function
 
 #End Region
@@ -174,7 +173,7 @@ Public Module Common
             strings = System.Text.RegularExpressions.Regex.Replace(strings, "(?m)^\s*Public (\S+) As String ", "$1")
             ' Splits on CR only. The LF left at the start of the next line is removed by Trim
             ' below.
-            Dim strTemp As String() = strings.Replace("= """, "=").Split(Microsoft.VisualBasic.Chr(13))
+            Dim strTemp As String() = strings.Replace("= """, "=").Split(ControlChars.Cr)
             For i As Integer = 0 To strTemp.Length - 1
                 strTemp(i) = strTemp(i).Trim().TrimEnd(""""c)
 
@@ -186,8 +185,7 @@ Public Module Common
             Next
             Return strTemp
         Catch ex As Exception
-            Dim methodName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
-            Throw New Exception("Errors in " & methodName & " " & vbCrLf & "details: " & vbCrLf & "strings = " & strings.ToString & vbCrLf & ex.Message)
+            Throw New Exception("Errors in " & System.Reflection.MethodBase.GetCurrentMethod().Name & " " & vbCrLf & "details: " & vbCrLf & "strings = " & strings.ToString & vbCrLf & ex.Message)
         End Try
     End Function
 

@@ -20,10 +20,9 @@ Partial Public Class OneClickHelp
 
 
             LoadParametersFromUserConfig(ProjectFile)
-            Dim senders As Object = ""
             ' This runs the same code as the Run button, with an empty string as sender and no
             ' event args. Returning 0 means only that no exception reached this method.
-            btnRun_Click(senders, Nothing)
+            btnRun_Click("", Nothing)
 
             Return 0
 
@@ -55,7 +54,6 @@ Partial Public Class OneClickHelp
                         ' Example: C:\Help\guide.chm gives C:\Help\guide. For C:\a.chm,
                         ' GetDirectoryName returns "C:\", and TrimEnd keeps the result "C:\a"
                         ' instead of "C:\\a".
-                        txtProjectPath.Text = Path.GetDirectoryName(txtFileFolder.Text).TrimEnd("\") + "\" + Path.GetFileNameWithoutExtension(txtFileFolder.Text)
                         txtProjectPath.Text = Path.GetDirectoryName(txtFileFolder.Text).TrimEnd("\") + "\" + Path.GetFileNameWithoutExtension(txtFileFolder.Text)
 
                         ' An existing caption is kept, and only an empty one takes the file name.
@@ -99,8 +97,7 @@ Partial Public Class OneClickHelp
             ProjectFile = ""
             Me.Text = meName
         Catch ex As Exception
-            Dim source As String = System.Reflection.MethodInfo.GetCurrentMethod.Name
-            Logger.ShowError(hT.Item("ErrorIn") & source & hT.Item("TTmnuClearForms") + vbCrLf + _
+            Logger.ShowError(hT.Item("ErrorIn") & System.Reflection.MethodInfo.GetCurrentMethod.Name & hT.Item("TTmnuClearForms") + vbCrLf + _
                                hT.Item("ErrorsDetails") & ErrorDetails(ex))
         Finally
             IsmnuClearForms_Click = False
@@ -223,7 +220,7 @@ Partial Public Class OneClickHelp
                     End If
 
                     If type = EventType.SysMSG Then
-                        sbMessages.Text = message.ToString
+                        sbMessages.Text = message
                         ' SysMSG returns here. SysErr does not return, so it also goes through the
                         ' Select below.
                         Return
@@ -279,15 +276,14 @@ Partial Public Class OneClickHelp
 
                         Case EventType.Caption
                             pbBuild.Visible = True
-                            sbMessages.Text = message.ToString
+                            sbMessages.Text = message
 
                     End Select
                 Catch ex As Exception
-                    Dim _source2 As String = System.Reflection.MethodInfo.GetCurrentMethod.Name
                     ' Errors are not shown here. They are wrapped with the message and type and
                     ' passed on to the caller.
-                    Throw New Exception(hT.Item("ErrorIn") & _source2 & " " & hT.Item("TTFileChanged") + vbCrLf + _
-                   hT.Item("ErrorsDetails") & "message = " + message.ToString + vbCrLf + "type = " + type.ToString + vbCrLf + _
+                    Throw New Exception(hT.Item("ErrorIn") & System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & hT.Item("TTFileChanged") + vbCrLf + _
+                   hT.Item("ErrorsDetails") & "message = " + message + vbCrLf + "type = " + type.ToString + vbCrLf + _
                                  EvlevikRetail.Common.Logger.FixIt.ErrorDetails(ex))
                 End Try
             End If
@@ -424,8 +420,7 @@ Partial Public Class OneClickHelp
                     End If
                 End If
             Catch ex As Exception
-                Dim _source As String = System.Reflection.MethodInfo.GetCurrentMethod.Name
-                Logger.ShowError(hT.Item("ErrorIn") & _source & " " & hT.Item("TTcmbCssFile") + vbCrLf + _
+                Logger.ShowError(hT.Item("ErrorIn") & System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & hT.Item("TTcmbCssFile") + vbCrLf + _
                                  hT.Item("ErrorsDetails") & EvlevikRetail.Common.Logger.FixIt.ErrorDetails(ex))
             End Try
         End If
@@ -485,21 +480,21 @@ Partial Public Class OneClickHelp
                         Dim filename As String = fic.FullName
                         Dim erorDetail As String = ""
                         Dim chmprojectpath As String = ""
-                        Dim namefile = FileToString(filename, erorDetail, chmprojectpath)
+                        Dim content = FileToString(filename, erorDetail, chmprojectpath)
                         ' Each copied .1ch and .cmd file has the fixed Documents path swapped for
                         ' PublicDocuments and is written back as UTF-8. Any failure ends both
                         ' loops, the outer Catch shows it, and the remaining files keep the old path.
-                        namefile = namefile.Replace("C:\Documents and Settings\All Users\Documents", PublicDocuments)
-                        WriteFile(fic.FullName, namefile, System.Text.Encoding.UTF8)
+                        content = content.Replace("C:\Documents and Settings\All Users\Documents", PublicDocuments)
+                        WriteFile(fic.FullName, content, System.Text.Encoding.UTF8)
                     Next
 
                     For Each fic In folder.GetFiles("*.cmd")
                         Dim filename As String = fic.FullName
                         Dim erorDetail As String = ""
                         Dim chmprojectpath As String = ""
-                        Dim namefile = FileToString(filename, erorDetail, chmprojectpath)
-                        namefile = namefile.Replace("C:\Documents and Settings\All Users\Documents", PublicDocuments)
-                        WriteFile(fic.FullName, namefile, System.Text.Encoding.UTF8)
+                        Dim content = FileToString(filename, erorDetail, chmprojectpath)
+                        content = content.Replace("C:\Documents and Settings\All Users\Documents", PublicDocuments)
+                        WriteFile(fic.FullName, content, System.Text.Encoding.UTF8)
                     Next
                 Catch ex As Exception
                     Throw

@@ -10,7 +10,7 @@ Partial Public Class OneClickHelp
     Inherits System.Windows.Forms.Form
 
     Private Sub FormParameters(ByVal parameter As FormOptions)
-        Dim ss As String = Wrapper.ProjectFile
+        Dim previousProjectFile As String = Wrapper.ProjectFile
 
         ' ConfigFile becomes the project file only for the length of this call. The Finally block
         ' puts the previous value back, even when an exception is thrown.
@@ -62,12 +62,11 @@ Partial Public Class OneClickHelp
             End Select
 
         Catch ex As Exception
-            Dim ss1 As String = System.Reflection.MethodBase.GetCurrentMethod().Name
             ' Failures, including the backup copy, are rethrown with the parameter value added to
             ' the details.
-            Throw New Exception(hT("ErrorIn") & ss1 & " " & hT("TTFormParameters") + vbCrLf + hT("ErrorsDetails") & vbCrLf & "parameter = " + parameter.ToString + vbCrLf + FixIt.ErrorDetails(ex))
+            Throw New Exception(hT("ErrorIn") & System.Reflection.MethodBase.GetCurrentMethod().Name & " " & hT("TTFormParameters") + vbCrLf + hT("ErrorsDetails") & vbCrLf & "parameter = " + parameter.ToString + vbCrLf + FixIt.ErrorDetails(ex))
         Finally
-            Wrapper.ProjectFile = ss
+            Wrapper.ProjectFile = previousProjectFile
         End Try
     End Sub
 

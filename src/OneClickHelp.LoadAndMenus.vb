@@ -95,29 +95,29 @@ Partial Public Class OneClickHelp
 
             meName = Me.Text
 
-            Dim ss() As String
-            ' ReDim to -1 leaves an empty array rather than Nothing, so ss.Length is 0 if the
+            Dim args() As String
+            ' ReDim to -1 leaves an empty array rather than Nothing, so args.Length is 0 if the
             ' helper adds no parts.
-            ReDim ss(-1)
+            ReDim args(-1)
 
-            Dim s As String = System.Environment.CommandLine
+            Dim commandLine As String = System.Environment.CommandLine
 
-            Split(s, " /", ss, -1, "")
+            Split(commandLine, " /", args, -1, "")
 
             ' The build-and-exit path needs exactly three parts: the program, "go", and an
             ' existing file once "p:" and the quotes are removed.
-            If ss.Length = 3 AndAlso ss(1) = "go" AndAlso IO.File.Exists(ss(2).Replace("p:", "").Trim(Chr(34))) Then
+            If args.Length = 3 AndAlso args(1) = "go" AndAlso IO.File.Exists(args(2).Replace("p:", "").Trim(ControlChars.Quote)) Then
                 '"C:\FileUtighty\FileUtighty***\Delphi6.1ch" /go /p:"DelphiTutor.chm"
-                ProjectFile = ss(2).Replace("p:", "").Trim(Chr(34))
+                ProjectFile = args(2).Replace("p:", "").Trim(ControlChars.Quote)
                 ' End stops the process at once, so a command-line build never shows the form and
                 ' raises no FormClosing events.
                 RunFromCommandLine()
                 End
             End If
 
-            ' The second split is on quoted arguments, so ss(1) is the first quoted argument after
+            ' The second split is on quoted arguments, so args(1) is the first quoted argument after
             ' the program path and is tested below as a project file.
-            Split(s, " """, ss, -1, """")
+            Split(commandLine, " """, args, -1, """")
 
             ' Each entry is an "X Y" string such as "12 40", taken from the designer layout; keep
             ' this order, since the trailing 0 marks entry 0 and reordering shifts every later
@@ -151,13 +151,13 @@ Partial Public Class OneClickHelp
 
                 ' Any error here, including a bad project file, is dropped by the empty Catch so
                 ' the form still opens with defaults.
-                If Not ss Is Nothing AndAlso ss.Length >= 2 AndAlso _
-                    IO.File.Exists(ss(1).Trim(Chr(34))) AndAlso _
-                    IO.Path.GetExtension(ss(1).Trim(Chr(34))) = ".1ch" Then
-                    '1-st parameter  ss(0) = "S:\C#\OneClickHelp\OneClickHelp.exe" Not Null 
+                If Not args Is Nothing AndAlso args.Length >= 2 AndAlso _
+                    IO.File.Exists(args(1).Trim(ControlChars.Quote)) AndAlso _
+                    IO.Path.GetExtension(args(1).Trim(ControlChars.Quote)) = ".1ch" Then
+                    '1-st parameter  args(0) = "S:\C#\OneClickHelp\OneClickHelp.exe" Not Null 
                     '"C:\FileUtighty\FileUtighty***\Delphi6.1ch" /go
                     '"C:\FileUtighty\FileUtighty***\Delphi6.1ch" >> Only this
-                    ProjectFile = ss(1).Trim(Chr(34))
+                    ProjectFile = args(1).Trim(ControlChars.Quote)
                     ' A project passed as the first quoted argument is loaded before the form
                     ' parameters are applied.
                     LoadParametersFromUserConfig(ProjectFile)
@@ -188,8 +188,7 @@ Partial Public Class OneClickHelp
             pbBuild.Visible = False
             tpWord2Help.BackColor = SystemColors.Control
         Catch ex As Exception
-            Dim st As String = System.Reflection.MethodBase.GetCurrentMethod.Name
-            ShowError(hT("ErrorIn") & st & " " & hT("TTOneClickHelp_Load") + vbCrLf + hT("ErrorsDetails") & vbCrLf & ErrorDetails(ex), MessageType.Error, True, False, True)
+            ShowError(hT("ErrorIn") & System.Reflection.MethodBase.GetCurrentMethod.Name & " " & hT("TTOneClickHelp_Load") + vbCrLf + hT("ErrorsDetails") & vbCrLf & ErrorDetails(ex), MessageType.Error, True, False, True)
         End Try
 
     End Sub
@@ -200,15 +199,15 @@ Partial Public Class OneClickHelp
 
     Private Sub btnLoadConfigFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLoadConfigFile.Click, btnLoadConfigFile.Click
 
-        Dim MyFile As New OpenFileDialog
+        Dim openDialog As New OpenFileDialog
 
         Try
             'Config file
-            MyFile.Filter = "1ch files (*.1ch)|*.1ch|All files (*.*)|*.*"
-            MyFile.RestoreDirectory = True
+            openDialog.Filter = "1ch files (*.1ch)|*.1ch|All files (*.*)|*.*"
+            openDialog.RestoreDirectory = True
 
-            If MyFile.ShowDialog = Windows.Forms.DialogResult.OK Then
-                ProjectFile = MyFile.FileName
+            If openDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
+                ProjectFile = openDialog.FileName
                 ' The chosen file goes into the recent list before its parameters are loaded.
                 MruList.AddNewFile(ProjectFile)
                 'Load Parameters From User Config
@@ -358,8 +357,7 @@ Partial Public Class OneClickHelp
                 NewConfig = Nothing
 
             Catch ex As Exception
-                Dim st As String = System.Reflection.MethodBase.GetCurrentMethod.Name
-                ShowError(hT("ErrorIn") & st & " " & hT("TTbtnEditAppConfig") + vbCrLf + hT("ErrorsDetails") & vbCrLf & ErrorDetails(ex), MessageType.Error, True, False, True)
+                ShowError(hT("ErrorIn") & System.Reflection.MethodBase.GetCurrentMethod.Name & " " & hT("TTbtnEditAppConfig") + vbCrLf + hT("ErrorsDetails") & vbCrLf & ErrorDetails(ex), MessageType.Error, True, False, True)
             End Try
         End If
 
@@ -374,20 +372,18 @@ Partial Public Class OneClickHelp
         Try
             img = GetEmbeddedResource(System.Reflection.Assembly.GetExecutingAssembly.Location, "logo.gif", Nothing)
 
-            Dim f As Form
-
-            f = New AboutBox
-            CType(f, AboutBox).AppImage = CType(img, System.Drawing.Image)
-            CType(f, AboutBox).AppTitle = Info.Title
-            CType(f, AboutBox).AppDescription = Info.Description
-            CType(f, AboutBox).AppVersion = Info.Version
-            CType(f, AboutBox).AppCopyright = Info.Copyright
-            CType(f, AboutBox).AppMoreInfo = "%product% is %copyright%, %trademark%" & vbCrLf & vbCrLf & _
+            Dim f As New AboutBox
+            f.AppImage = CType(img, System.Drawing.Image)
+            f.AppTitle = Info.Title
+            f.AppDescription = Info.Description
+            f.AppVersion = Info.Version
+            f.AppCopyright = Info.Copyright
+            f.AppMoreInfo = "%product% is %copyright%, %trademark%" & vbCrLf & vbCrLf & _
             "Russian: http://www.vendor.example/" & vbCrLf & _
             "English: http://www.vendor.example/en/" & vbCrLf & vbCrLf & _
             "License:" & vbCrLf & licInfo & vbCrLf & _
             "To get the detailed information about of the license press F1 in main form and see section License Reception"
-            f.ShowDialog(CType(Me, Windows.Forms.IWin32Window))
+            f.ShowDialog(Me)
             f.Dispose()
 
         Catch ex As Exception
@@ -399,7 +395,7 @@ Partial Public Class OneClickHelp
 
     Private Sub mnuHelpChm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpChm.Click
         Try
-            Help.ShowHelp(CType(Me, Control), HelpProvider.HelpNamespace)
+            Help.ShowHelp(Me, HelpProvider.HelpNamespace)
         Catch ex As Exception
             ShowError("Error in mnuHelpChm_Click)" & vbCrLf & _
             "Error details :" & vbCrLf & _
@@ -409,7 +405,7 @@ Partial Public Class OneClickHelp
 
     Private Sub mnuCollectionMaster_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCollectionMaster.Click
         Try
-            Help.ShowHelp(CType(Me, Control), CollectionMaster.HelpNamespace)
+            Help.ShowHelp(Me, CollectionMaster.HelpNamespace)
         Catch ex As Exception
             ShowError("Error in mnuCollectionMaster_Click)" & vbCrLf & _
             "Error details :" & vbCrLf & _
@@ -419,7 +415,7 @@ Partial Public Class OneClickHelp
 
     Private Sub mnuIndexHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuIndexHelp.Click
         Try
-            Help.ShowHelpIndex(CType(Me, Control), HelpProvider.HelpNamespace)
+            Help.ShowHelpIndex(Me, HelpProvider.HelpNamespace)
         Catch ex As Exception
             ShowError("Error in mnuIndexHelp_Click)" & vbCrLf & _
             "Error details :" & vbCrLf & _
@@ -430,7 +426,7 @@ Partial Public Class OneClickHelp
     Private Sub mnuSearchHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSearchHelp.Click
         Try
             ' Find with an empty parameter opens the help file's search.
-            Help.ShowHelp(CType(Me, Control), HelpProvider.HelpNamespace, HelpNavigator.Find, "")
+            Help.ShowHelp(Me, HelpProvider.HelpNamespace, HelpNavigator.Find, "")
         Catch ex As Exception
             ShowError("Error in mnuSearchHelp_Click)" & vbCrLf & _
             "Error details :" & vbCrLf & _

@@ -33,8 +33,7 @@ Partial Public Class OneClickHelp
 		'(Загрузить параметры из конфигурационного файла (обычно параметры пользователя))
 		If project Is Nothing OrElse Not System.IO.File.Exists(project) OrElse Array.IndexOf({".1ch", ".xml", ".config"}, System.IO.Path.GetExtension(project).ToLower) < 0 Then Exit Sub
 		Logger.Wrapper.ProjectFile = project
-		Dim p = New frmPropertyGrid(project)
-		PropertyGrid = p.Project
+		PropertyGrid = New frmPropertyGrid(project).Project
 		ProjectFile = project
 		Try
 			' This flag stays set while the controls are filled. Finally clears it even when a
@@ -105,8 +104,7 @@ Partial Public Class OneClickHelp
 			frmConfig.Close()
 
 		Catch ex As Exception
-			Dim _MethodName As String = MethodBase.GetCurrentMethod().Name
-			ShowError(hT("ErrorIn") & _MethodName & " " & hT("TTLoadParametersFromUserConfig") + vbCrLf + hT("ErrorsDetails") & _
+			ShowError(hT("ErrorIn") & MethodBase.GetCurrentMethod().Name & " " & hT("TTLoadParametersFromUserConfig") + vbCrLf + hT("ErrorsDetails") & _
 			 "configFile = " + ConfigFile.ToString + vbCrLf + ErrorDetails(ex), MessageType.Error, True, False, True)
 		Finally
 			isLoadParametersFromUserConfig = False
@@ -298,8 +296,7 @@ Partial Public Class OneClickHelp
 				End If
 			End If
 		Catch ex As Exception
-			Dim _MethodName As String = MethodBase.GetCurrentMethod().Name
-			ShowError(hT("ErrorIn") & _MethodName & " " & hT("OneClickHelp_DragDrop") + vbCrLf + hT("ErrorsDetails") & ErrorDetails(ex), MessageType.Error, True, False, True)
+			ShowError(hT("ErrorIn") & MethodBase.GetCurrentMethod().Name & " " & hT("OneClickHelp_DragDrop") + vbCrLf + hT("ErrorsDetails") & ErrorDetails(ex), MessageType.Error, True, False, True)
 		End Try
 
 	End Sub

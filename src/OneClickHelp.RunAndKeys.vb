@@ -90,8 +90,7 @@ Partial Public Class OneClickHelp
 			If lang Is Nothing OrElse lang = "" Then
 				lang = "1049"
 			Else
-				Dim y As String() = lang.Split(" "c)
-				lang = y(0)
+				lang = lang.Split(" "c)(0)
 			End If
 
 
@@ -138,8 +137,6 @@ Partial Public Class OneClickHelp
 						Exit Sub
 					End If
 
-					Dim hTable As New Hashtable
-
 
 					'Object of DirectoryEngine class.
 					oFE = New DirectoryRecursionEngine.DirectoryEngine(txtProjectPath.Text, txtFilter.Text, True, False, ProjectFile, ConfigFile)
@@ -148,7 +145,7 @@ Partial Public Class OneClickHelp
 
 					' TabPage.ToString returns "TabPage: " plus the caption, so the engine
 					' receives the tab's caption text.
-					oFE.StartRecursion(tcProgramms.SelectedTab.ToString.Replace("TabPage: ", ""), txtProjectPath.Text, chkOpenHelp.Checked, txtNavigationImages.Text, txtChmCaption.Text, txtFolderName.Text, CStr(99), cmbHelpFormat.SelectedIndex, "", lang, txtFilter.Text, chkHxsCompilation.Checked)
+					oFE.StartRecursion(tcProgramms.SelectedTab.ToString.Replace("TabPage: ", ""), txtProjectPath.Text, chkOpenHelp.Checked, txtNavigationImages.Text, txtChmCaption.Text, txtFolderName.Text, "99", cmbHelpFormat.SelectedIndex, "", lang, txtFilter.Text, chkHxsCompilation.Checked)
 
 				Case "tpWord2Help" 'Word to Help
 
@@ -173,7 +170,7 @@ Partial Public Class OneClickHelp
 					' Only the Word path hands the license state to the engine.
 					oFE.isLicensed = permit.IsLicensed
 					'Calling recursive function.
-					oFE.StartRecursion(tcProgramms.SelectedTab.ToString.Replace("TabPage: ", ""), txtProjectPath.Text, chkOpenHelp.Checked, txtNavigationImages.Text, txtChmCaption.Text, txtFolderName.Text, CStr(99), cmbHelpFormat.SelectedIndex, cmbCssFile.SelectedItem, lang, txtFilter.Text, chkHxsCompilation.Checked)
+					oFE.StartRecursion(tcProgramms.SelectedTab.ToString.Replace("TabPage: ", ""), txtProjectPath.Text, chkOpenHelp.Checked, txtNavigationImages.Text, txtChmCaption.Text, txtFolderName.Text, "99", cmbHelpFormat.SelectedIndex, cmbCssFile.SelectedItem, lang, txtFilter.Text, chkHxsCompilation.Checked)
 
 				Case "tpDeCompilation"
 					If Not File.Exists(txtFileFolder.Text) OrElse (Not Path.GetExtension(txtFileFolder.Text).ToLower = ".chm" AndAlso Not Path.GetExtension(txtFileFolder.Text).ToLower = ".hxs") Then
@@ -193,7 +190,7 @@ Partial Public Class OneClickHelp
 
 					AddHandler DirectoryRecursionEngine.DirectoryEngine.RecursionProcessed1, AddressOf EventOccur
 					'Calling recursive function.
-					oFE.StartRecursion(tcProgramms.SelectedTab.ToString.Replace("TabPage: ", ""), txtProjectPath.Text, chkOpenHelp.Checked, txtNavigationImages.Text, txtChmCaption.Text, txtFolderName.Text, CStr(99), cmbHelpFormat.SelectedIndex, "", lang, txtFilter.Text, chkHxsCompilation.Checked)
+					oFE.StartRecursion(tcProgramms.SelectedTab.ToString.Replace("TabPage: ", ""), txtProjectPath.Text, chkOpenHelp.Checked, txtNavigationImages.Text, txtChmCaption.Text, txtFolderName.Text, "99", cmbHelpFormat.SelectedIndex, "", lang, txtFilter.Text, chkHxsCompilation.Checked)
 
 				Case "tpCollection"
 					If Not Directory.Exists(txtProjectPath.Text) Then
@@ -208,7 +205,7 @@ Partial Public Class OneClickHelp
 
 					AddHandler DirectoryRecursionEngine.DirectoryEngine.RecursionProcessed1, AddressOf EventOccur
 					'Calling recursive function.
-					oFE.StartRecursion(tcProgramms.SelectedTab.ToString.Replace("TabPage: ", ""), txtProjectPath.Text, chkOpenHelp.Checked, txtNavigationImages.Text, txtChmCaption.Text, txtFolderName.Text, CStr(99), cmbHelpFormat.SelectedIndex, "", lang, txtFilter.Text, chkHxsCompilation.Checked)
+					oFE.StartRecursion(tcProgramms.SelectedTab.ToString.Replace("TabPage: ", ""), txtProjectPath.Text, chkOpenHelp.Checked, txtNavigationImages.Text, txtChmCaption.Text, txtFolderName.Text, "99", cmbHelpFormat.SelectedIndex, "", lang, txtFilter.Text, chkHxsCompilation.Checked)
 
 				Case "tpChm2Word"
 					If Not File.Exists(txtFileFolder.Text) OrElse (Not Path.GetExtension(txtFileFolder.Text).ToLower = ".chm" AndAlso Not Path.GetExtension(txtFileFolder.Text).ToLower = ".hxs") Then
@@ -225,7 +222,7 @@ Partial Public Class OneClickHelp
 
 					AddHandler DirectoryRecursionEngine.DirectoryEngine.RecursionProcessed1, AddressOf EventOccur
 					'Calling recursive function.
-					oFE.StartRecursion(tcProgramms.SelectedTab.ToString.Replace("TabPage: ", ""), txtProjectPath.Text, chkOpenWordFile.Checked, txtRegexFile.Text, txtChmCaption.Text, txtFolderName.Text, CStr(99), cmbHelpFormat.SelectedIndex, "", lang, txtFilter.Text, chkHxsCompilation.Checked)
+					oFE.StartRecursion(tcProgramms.SelectedTab.ToString.Replace("TabPage: ", ""), txtProjectPath.Text, chkOpenWordFile.Checked, txtRegexFile.Text, txtChmCaption.Text, txtFolderName.Text, "99", cmbHelpFormat.SelectedIndex, "", lang, txtFilter.Text, chkHxsCompilation.Checked)
 			End Select
 
 			' Clearing oFE after a normal run makes the Finally block reload the parameters.
