@@ -31,7 +31,7 @@ Partial Public Class OneClickHelp
 
 	Private Sub LoadParametersFromUserConfig(ByVal project As String)
 		'(Загрузить параметры из конфигурационного файла (обычно параметры пользователя))
-		If project Is Nothing OrElse Not System.IO.File.Exists(project) OrElse Array.IndexOf({".1ch", ".xml", ".config"}, System.IO.Path.GetExtension(project).ToLower) < 0 Then Exit Sub
+		If project Is Nothing OrElse Not System.IO.File.Exists(project) OrElse Array.IndexOf({".1ch", ".xml", ".config"}, System.IO.Path.GetExtension(project).ToLower) < 0 OrElse project = ConfigFile Then Exit Sub
 		Logger.Wrapper.ProjectFile = project
 		PropertyGrid = New frmPropertyGrid(project).Project
 		ProjectFile = project

@@ -154,15 +154,23 @@ Public Class ProjectFileTests
     End Sub
 
     <Fact>
-    Public Sub EditConfigFileSavesTheChangedValueIntoTheAppConfig()
+    Public Sub EditConfigFileSavesTheChangedValueIntoTheAppConfigAndKeepsTheProject()
+        Dim file As String = NewProject("open.1ch", "ChmCaption", "Guide X")
         Ui.Run(Sub()
                    Dim w = Ui.Window
+                   Ui.Drop(w, file)
                    Ui.WithDialog(Sub(f)
                                      Dim grid = Ui.Descendants(f).OfType(Of DataGridView).Single
                                      grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(0).Value) = "OneclickHelpTopMost").Cells(1).Value = "True"
                                      Ui.Descendants(f).OfType(Of Button).Single(Function(b) b.Text = "Save").PerformClick()
                                  End Sub, Sub() w.mnuEditConfigFile.PerformClick())
                    Assert.Equal("True", Value(w.ConfigFile, "appSettings", "OneclickHelpTopMost"))
+                   Assert.Equal(file, w.ProjectFile)
+                   Assert.EndsWith(" - open.1ch", w.Text)
+                   w.txtChmCaption.Text = "Guide Y"
+                   w.btnSaveParameters.PerformClick()
+                   Assert.Equal("Guide Y", Value(file, "ProjectSettings", "ChmCaption"))
+                   Assert.Null(Value(w.ConfigFile, "ProjectSettings", "ChmCaption"))
                End Sub)
     End Sub
 
